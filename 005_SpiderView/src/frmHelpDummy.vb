@@ -1,0 +1,6 @@
+''' <summary>
+''' No members; the designer only sets the title and font scaling.
+''' </summary>
+Public Class frmHelpDummy
+
+End Class
