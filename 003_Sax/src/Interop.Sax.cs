@@ -61,6 +61,7 @@ namespace Sax
     [ComImport, Guid("2C33770B-C1C8-4221-850B-386356AB4A7D"), ComSourceInterfaces(typeof(_ISerialEvents)), TypeLibType((short) 2), ClassInterface((short) 0)]
     public class CSerialClass : ISerial, CSerial, _ISerialEvents_Event
     {
+        public virtual extern event _ISerialEvents_DataReadyEventHandler DataReady;
         [MethodImpl(MethodImplOptions.InternalCall), DispId(4)]
         public virtual extern bool Open();
         [MethodImpl(MethodImplOptions.InternalCall), DispId(5)]

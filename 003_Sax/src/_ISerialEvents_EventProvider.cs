@@ -1,6 +1,7 @@
 using System;
 using System.Runtime.InteropServices;
 using System.Collections;
+using System.Reflection;
 using System.Runtime.InteropServices.ComTypes;
 using System.Threading;
 
@@ -26,7 +27,9 @@ namespace Sax
         }
 
 
-        public void add_DataReady(_ISerialEvents_DataReadyEventHandler handler)
+        public event _ISerialEvents_DataReadyEventHandler DataReady
+        {
+        add
         {
             bool lockTaken = false;
             try
@@ -44,7 +47,7 @@ namespace Sax
                 // the list.
                 m_ConnectionPoint.Advise(eventSinkHelper, out cookie);
                 eventSinkHelper.m_dwCookie = cookie;
-                eventSinkHelper.m_DataReadyDelegate = handler;
+                eventSinkHelper.m_DataReadyDelegate = value;
                 m_aEventSinkHelpers.Add(eventSinkHelper);
             }
             finally
@@ -56,7 +59,7 @@ namespace Sax
             }
         }
 
-        public void remove_DataReady(_ISerialEvents_DataReadyEventHandler handler)
+        remove
         {
             bool lockTaken = false;
             try
@@ -73,7 +76,7 @@ namespace Sax
                         _ISerialEvents_SinkHelper eventSinkHelper = (_ISerialEvents_SinkHelper)(m_aEventSinkHelpers[index]);
                         // Only the first matching helper is removed. A handler added twice has two
                         // helpers and needs two removals.
-                        if ((eventSinkHelper.m_DataReadyDelegate != null) && (eventSinkHelper.m_DataReadyDelegate.Equals(handler)))
+                        if ((eventSinkHelper.m_DataReadyDelegate != null) && (eventSinkHelper.m_DataReadyDelegate.Equals(value)))
                         {
                             m_aEventSinkHelpers.RemoveAt(index);
                             m_ConnectionPoint.Unadvise(eventSinkHelper.m_dwCookie);
@@ -99,6 +102,7 @@ namespace Sax
                 }
             }
         }
+        }
 
 
         public _ISerialEvents_EventProvider(object ConnectionPointContainer)
@@ -108,7 +112,7 @@ namespace Sax
 
         public void Dispose() 
         {
-            Finalize(); 
+            GetType().GetMethod("Finalize", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(this, null); 
             GC.SuppressFinalize(this); 
         }
     }

@@ -40,7 +40,7 @@ namespace Model
         }
 
         public void Dispose() {
-            this.Finalize();
+            this.GetType().GetMethod("Finalize", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(this, null);
             // Cleanup already ran, so the finalizer must not repeat it.
             System.GC.SuppressFinalize(this);
         }

@@ -35,6 +35,35 @@ namespace FD400
     public delegate void _ISpectralEvents_SaveEventEventHandler();
 
     /// <summary>
+    /// _ISpectralEvents_SpectralReadyEventHandler delegate
+    /// </summary>
+    /// <param name="vSpectral">[in] </param>
+    [System.Runtime.InteropServices.ComVisible(false)]
+    public delegate void _ISpectralEvents_SpectralReadyEventHandler([System.Runtime.InteropServices.In][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] object vSpectral);
+
+    /// <summary>
+    /// _ISpectralEvents_RawReflReadyEventHandler delegate
+    /// </summary>
+    /// <param name="vRaw">[in] </param>
+    /// <param name="Status">[in] </param>
+    [System.Runtime.InteropServices.ComVisible(false)]
+    public delegate void _ISpectralEvents_RawReflReadyEventHandler([System.Runtime.InteropServices.In][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] object vRaw, [System.Runtime.InteropServices.In] int Status);
+
+    /// <summary>
+    /// _ISpectralEvents_RawConfigReadyEventHandler delegate
+    /// </summary>
+    /// <param name="vRaw">[in] </param>
+    [System.Runtime.InteropServices.ComVisible(false)]
+    public delegate void _ISpectralEvents_RawConfigReadyEventHandler([System.Runtime.InteropServices.In][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] object vRaw);
+
+    /// <summary>
+    /// _ISpectralEvents_StatusReadyEventHandler delegate
+    /// </summary>
+    /// <param name="vStatus">[in] </param>
+    [System.Runtime.InteropServices.ComVisible(false)]
+    public delegate void _ISpectralEvents_StatusReadyEventHandler([System.Runtime.InteropServices.In][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] object vStatus);
+
+    /// <summary>
     /// eAPUInfo enumeration
     /// </summary>
     public enum eAPUInfo

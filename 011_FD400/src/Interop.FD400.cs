@@ -18,6 +18,9 @@ namespace FD400
         [MethodImpl(MethodImplOptions.InternalCall), DispId(1)]
         public virtual extern void Init([MarshalAs(UnmanagedType.Interface), In] ISerial pSerial);
 
+        [DispId(2)]
+        public virtual extern int HyperZone { [MethodImpl(MethodImplOptions.InternalCall), DispId(2)] get; [MethodImpl(MethodImplOptions.InternalCall), DispId(2)] [param: In] set; }
+
         [MethodImpl(MethodImplOptions.InternalCall), DispId(3)]
         public virtual extern void ReadAPU([In] eAPUInfo ReadType);
 
@@ -34,9 +37,18 @@ namespace FD400
         [MethodImpl(MethodImplOptions.InternalCall), DispId(6)]
         public virtual extern void WriteFile([MarshalAs(UnmanagedType.BStr), In] string Filename);
 
+        [IndexerName("Value"), DispId(7)]
+        public virtual extern object this[[In, MarshalAs(UnmanagedType.BStr)] string ID] { [MethodImpl(MethodImplOptions.InternalCall), DispId(7)] [return: MarshalAs(UnmanagedType.Struct)] get; [MethodImpl(MethodImplOptions.InternalCall), DispId(7)] [param: In, MarshalAs(UnmanagedType.Struct)] set; }
+
+        [DispId(8)]
+        public virtual extern short Count { [MethodImpl(MethodImplOptions.InternalCall), DispId(8)] get; }
+
         [MethodImpl(MethodImplOptions.InternalCall), DispId(9), SpecialName]
         [return: MarshalAs(UnmanagedType.BStr)]
         public virtual extern string get_ID([In] short Index);
+
+        [DispId(10)]
+        public virtual extern object HyperZones { [MethodImpl(MethodImplOptions.InternalCall), DispId(10)] [return: MarshalAs(UnmanagedType.Struct)] get; [MethodImpl(MethodImplOptions.InternalCall), DispId(10)] [param: In, MarshalAs(UnmanagedType.Struct)] set; }
 
         /// <summary>
         /// The getter and the setter share DispId 11, which makes them one indexed property keyed
@@ -57,6 +69,12 @@ namespace FD400
 
         [MethodImpl(MethodImplOptions.InternalCall), DispId(13)]
         public virtual extern void WriteBinFile([MarshalAs(UnmanagedType.BStr), In] string Filename);
+
+        [DispId(14)]
+        public virtual extern int NumHyperZones { [MethodImpl(MethodImplOptions.InternalCall), DispId(14)] get; }
+
+        [DispId(15)]
+        public virtual extern int NumZones { [MethodImpl(MethodImplOptions.InternalCall), DispId(15)] get; }
 
         [MethodImpl(MethodImplOptions.InternalCall), DispId(0x10)]
         public virtual extern void HyperZoneAssign([In] short HyperZoneNum, [In] short ZoneNum);
@@ -143,14 +161,15 @@ namespace FD400
             }
         }
 
-        public void OnSaveFile(ref string name, ref short first, ref short second)
+        public void OnSaveFile(out string name, out short first, out short second)
         {
-            // With no subscriber the ref arguments return to the component unchanged.
+            // With no subscriber the out arguments go back to the component empty.
+            name = null;
+            first = 0;
+            second = 0;
             if (this.m_OnSaveFileDelegate != null)
             {
-                // The delegate takes out parameters, so any values the component passed in are not
-                // visible to the handler, and the handler must assign all three before they go
-                // back to the component.
+                // The handler must assign all three before they go back to the component.
                 this.m_OnSaveFileDelegate(out name, out first, out second);
             }
         }
