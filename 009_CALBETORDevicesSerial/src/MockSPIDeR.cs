@@ -19,6 +19,10 @@ namespace CALBETOR.Devices.Serial
         protected ReflectionCenterPoints m_ReflectionCenterPoints;
         protected int[] m_CenterPointsMap;
         protected List<Reflection> m_LightIntensities;
+        protected Dictionary<DACChannel, int> m_DACValues = new Dictionary<DACChannel, int>();
+        protected bool m_TECEnabled = true;
+        protected bool m_AutoLaserPower = true;
+        protected int m_LaserSetPoint_mA = 100;
         public Version DSPVersion { get; set; }
         public string Model { get; set; }
         public string SerialNumber { get; set; }
@@ -385,6 +389,68 @@ namespace CALBETOR.Devices.Serial
                 throw new ArgumentException("Invalid Center Points");
             }
             m_CenterPointsMap = centerPointMap;
+        }
+
+        /// <summary>
+        /// Returns the value last set on the channel, or 0 for a channel never set.
+        /// </summary>
+        public int GetDACValue(DACChannel channel)
+        {
+            CheckIsConnected();
+            int value;
+            m_DACValues.TryGetValue(channel, out value);
+            return value;
+        }
+
+        public void SetDACValue(DACChannel channel, int value)
+        {
+            CheckIsConnected();
+            m_DACValues[channel] = value;
+        }
+
+        public bool GetTECEnable()
+        {
+            CheckIsConnected();
+            return m_TECEnabled;
+        }
+
+        public void SetTECEnable(bool enabled)
+        {
+            CheckIsConnected();
+            m_TECEnabled = enabled;
+        }
+
+        public bool GetAutoLaserPower()
+        {
+            CheckIsConnected();
+            return m_AutoLaserPower;
+        }
+
+        public void SetAutoLaserPower(bool enabled)
+        {
+            CheckIsConnected();
+            m_AutoLaserPower = enabled;
+        }
+
+        /// <summary>
+        /// The mock's laser runs at its set point; the temperatures are fixed room values.
+        /// </summary>
+        public LaserStats GetLaserStats()
+        {
+            CheckIsConnected();
+            return new LaserStats { LaserCurrent_mA = m_LaserSetPoint_mA, LaserTemp_C = 25, BoardTemp_C = 30 };
+        }
+
+        public double? GetLaserSetPoint_mA()
+        {
+            CheckIsConnected();
+            return m_LaserSetPoint_mA;
+        }
+
+        public void SetLaserSetPoint(int laserPower_mA)
+        {
+            CheckIsConnected();
+            m_LaserSetPoint_mA = laserPower_mA;
         }
         #endregion
     }
