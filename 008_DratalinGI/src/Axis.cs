@@ -68,6 +68,62 @@ namespace Dratalin.GI
 
 		#endregion
 
+		#region Constructors
+
+		/// <summary>
+		/// A visible 0 to 10 axis with 4 major and 4 minor ticks and one decimal.
+		/// </summary>
+		public Axis() : this(0, 10, new DateTime(2000,1,1,0,0,0), new DateTime(2000,1,1,0,10,0),
+			4, 4, Color.Red, Color.Black, Color.Black, Color.Black, new Font("Arial", 8),
+			new Font("Arial", 8), 1, "", "h:mm:ss", LabelFormat.Default, AxisType.Normal, true)
+		{
+		}
+
+		public Axis(
+			double      minValue, 
+			double      maxValue, 
+			DateTime    minDateValue, 
+			DateTime    maxDateValue,
+			int         majTickCount, 
+			int         minTickCount,
+			Color       majTickColor,
+			Color       minTickColor,
+			Color       tickLabelColor,
+			Color       labelColor,
+			Font        labelFont,
+			Font        tickLabelFont,
+			int         labelPrecision,
+			string      label,
+			string      dateFormat,
+			LabelFormat labelFormat,
+			AxisType    axisType,
+			bool		visible)
+		{
+			m_labels			= new ArrayList();
+			m_minValue			= minValue;
+			m_maxValue			= maxValue;
+			m_minDateValue		= minDateValue.Ticks;
+			m_maxDateValue		= maxDateValue.Ticks;
+			m_majorTickCount	= Math.Max(0, majTickCount);
+			m_minorTickCount	= Math.Max(0, minTickCount);
+			m_majorTickColor	= majTickColor;
+			m_minorTickColor	= minTickColor;
+			m_tickLabelColor	= tickLabelColor;
+			m_labelColor		= labelColor;
+			m_labelFont			= labelFont;
+			m_tickLabelFont		= tickLabelFont;
+			m_labelPrecision	= Math.Min(labelPrecision, 5);
+			m_label				= label == null ? "" : label;
+			m_strDateTimeFormat	= dateFormat;
+			m_labelFormat		= labelFormat;
+			m_axisType			= axisType;
+			m_bVisible			= visible;
+			m_bRedraw			= true;
+			UpdateLabels();
+		}
+
+		#endregion
+
 		/// <summary>
 		/// Returns an empty string, so the property grid shows no summary text next to the expanded
 		/// axis.

@@ -9,6 +9,12 @@ namespace Dratalin.GI
 	{
 		Left = 0,
 		Right = 1,
+		/// <summary>
+		/// Not drawn at all.
+		/// </summary>
+		None = 2,
+		Interior = Left,
+		Exterior = Right,
 	}
 
 	/// <summary>
@@ -19,6 +25,11 @@ namespace Dratalin.GI
 		Normal = 0,
 		Inverted = 1,
 		Log = 2,
+		Linear = Normal,
+		None = Normal,
+		Numerical = Normal,
+		Value = Normal,
+		X_axis = Normal,
 	}
 
 	/// <summary>
@@ -29,6 +40,12 @@ namespace Dratalin.GI
 		Default = 0,
 		DateTime = 1,
 		Custom = 2,
+		Standard = Default,
+		Numeric = Default,
+		Decimal = Default,
+		Column = Default,
+		None = Default,
+		Date = DateTime,
 	}
 
 	/// <summary>
@@ -39,6 +56,21 @@ namespace Dratalin.GI
 		Bottom = 0,
 		Right = 1,
 		Left = 2,
+		/// <summary>
+		/// One row above the plot.
+		/// </summary>
+		Top = 3,
+		/// <summary>
+		/// A box in the top right corner of the plot, over the data.
+		/// </summary>
+		Inside = 4,
+		/// <summary>
+		/// A box in the top left corner of the plot, over the data.
+		/// </summary>
+		TopLeftInside = 5,
+		Inside_Top_Right = Inside,
+		TopLeft = Top,
+		LeftTop = Left,
 	}
 
 	/// <summary>
@@ -48,6 +80,12 @@ namespace Dratalin.GI
 	{
 		Circle = 0,
 		Square = 1,
+		/// <summary>
+		/// A short line in the series colour; SmallLine is half as long.
+		/// </summary>
+		Line = 2,
+		SmallLine = 3,
+		Normal = Square,
 	}
 
 	/// <summary>
@@ -60,6 +98,23 @@ namespace Dratalin.GI
 		Symbols = 2,
 		LineAndSymbols = 3,
 		Area = 4,
+		/// <summary>
+		/// A vertical line from the base line to each value.
+		/// </summary>
+		plPole = 5,
+		/// <summary>
+		/// Each value is held level until the next sample.
+		/// </summary>
+		Step = 6,
+		/// <summary>
+		/// Columns of all the cluster plots stand side by side in each sample's slot.
+		/// </summary>
+		MultiColumnCluster = 7,
+		plLine = Line,
+		LineSegment = Line,
+		Scatter = Symbols,
+		MultiColumnSingle = Bar,
+		CategorySinglePartial = Bar,
 	}
 
 	/// <summary>
@@ -69,6 +124,11 @@ namespace Dratalin.GI
 	{
 		Hide = 0,
 		Show = 1,
+		None = Hide,
+		Off = Hide,
+		Manual = Show,
+		Zoom = Show,
+		MovingWindow = Show,
 	}
 
 	/// <summary>
@@ -90,5 +150,22 @@ namespace Dratalin.GI
 		/// SymbolBitmap.
 		/// </summary>
 		Custom = 5,
+		/// <summary>
+		/// No symbol is drawn.
+		/// </summary>
+		None = 6,
+		OpenSquare = 7,
+		plus = 8,
+		OpenTriangle = 9,
+	}
+
+	/// <summary>
+	/// Designer code passes these as an axis's label precision: horizontal gives 0 decimals,
+	/// vertical 1.
+	/// </summary>
+	public enum AxisOrientationContinuous
+	{
+		horizontal = 0,
+		vertical = 1,
 	}
 }

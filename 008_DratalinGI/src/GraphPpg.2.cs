@@ -73,6 +73,7 @@ namespace Dratalin.GI
 			// NumericUpDown.Value throws ArgumentOutOfRangeException when the value is outside the
 			// control's Minimum..Maximum. The same applies to every numeric assignment below.
 			numBorderSize.Value = m_Graph.Border.Size;
+			m_PlotBackgroundColor = m_Graph.PlotBackgroundColor;
 			pnlPlotBackgroundColor.BackColor = m_Graph.PlotBackgroundColor;
 			chkAllowZoom.Checked = m_Graph.AllowZoom;
 

@@ -4,6 +4,259 @@ using System.ComponentModel;
 using System.Windows.Forms;
 namespace Dratalin.GI{
 	public partial class GraphPpg : System.Windows.Forms.Form{
+		private System.ComponentModel.Container components = null;
+		private System.Windows.Forms.TabControl tabControl1;
+		private System.Windows.Forms.TabPage tabPage1;
+		private System.Windows.Forms.TextBox txtPlotBackgroundImage;
+		private System.Windows.Forms.Button btnPlotBackgroundImageBrowse;
+		private System.Windows.Forms.Label label40;
+		private System.Windows.Forms.TextBox txtBackgroundImage;
+		private System.Windows.Forms.Button btnBackgroundImageBrowse;
+		private System.Windows.Forms.Label label39;
+		private System.Windows.Forms.Panel pnlPlotBackgroundColor;
+		private System.Windows.Forms.CheckBox chkAllowZoom;
+		private System.Windows.Forms.GroupBox groupBox2;
+		private System.Windows.Forms.Panel pnlShadowColor;
+		private System.Windows.Forms.Panel pnlBorderColor;
+		private System.Windows.Forms.Button btnShadowColor;
+		private System.Windows.Forms.Button btnBorderColor;
+		private System.Windows.Forms.NumericUpDown numBorderSize;
+		private System.Windows.Forms.ComboBox cmbBorderStyle;
+		private System.Windows.Forms.Label label3;
+		private System.Windows.Forms.Label label2;
+		private System.Windows.Forms.GroupBox groupBox1;
+		private System.Windows.Forms.CheckBox chkTitleVisible;
+		private System.Windows.Forms.Button btnTitleColor;
+		private System.Windows.Forms.Button btnTitleFont;
+		private System.Windows.Forms.TextBox txtTitle;
+		private System.Windows.Forms.Label label1;
+		private System.Windows.Forms.Panel pnlTitleColor;
+		private System.Windows.Forms.Button btnPlotBackgroundColor;
+		private System.Windows.Forms.TabPage tabPage2;
+		private System.Windows.Forms.GroupBox groupBox16;
+		private System.Windows.Forms.TextBox txtHighAlarmValue;
+		private System.Windows.Forms.Panel pnlHighAlarmColor;
+		private System.Windows.Forms.Button btnHighAlarmColor;
+		private System.Windows.Forms.Label label42;
+		private System.Windows.Forms.CheckBox chkHighAlarmEnable;
+		private System.Windows.Forms.TextBox txtLowAlarmValue;
+		private System.Windows.Forms.Panel pnlLowAlarmColor;
+		private System.Windows.Forms.Button btnLowAlarmColor;
+		private System.Windows.Forms.Label label41;
+		private System.Windows.Forms.CheckBox chkLowAlarmEnable;
+		private System.Windows.Forms.GroupBox groupBox15;
+		private System.Windows.Forms.TextBox txtCustomSymbolFile;
+		private System.Windows.Forms.Button btnBrowseSymbol;
+		private System.Windows.Forms.Label label37;
+		private System.Windows.Forms.ComboBox cmbSymbol;
+		private System.Windows.Forms.Label label36;
+		private System.Windows.Forms.Panel pnlPlotColor;
+		private System.Windows.Forms.ComboBox cmbPlotAxis;
+		private System.Windows.Forms.Label label4;
+		private System.Windows.Forms.Button btnPlotColor;
+		private System.Windows.Forms.ComboBox cmbPlotType;
+		private System.Windows.Forms.TextBox txtSeriesName;
+		private System.Windows.Forms.Label label17;
+		private System.Windows.Forms.Label label15;
+		private System.Windows.Forms.CheckBox chkPlotVisible;
+		private System.Windows.Forms.NumericUpDown numPlot;
+		private System.Windows.Forms.Label label14;
+		private System.Windows.Forms.TabPage tabPage3;
+		private System.Windows.Forms.Panel pnlMinorGridColor;
+		private System.Windows.Forms.Panel pnlMajorGridColor;
+		private System.Windows.Forms.CheckBox chkMinorVerticalGridVisible;
+		private System.Windows.Forms.CheckBox chkMajorVerticalGridVisible;
+		private System.Windows.Forms.CheckBox chkMajorHorizontalGridVisible;
+		private System.Windows.Forms.CheckBox chkMinorHorizontalGridVisible;
+		private System.Windows.Forms.Button btnMajorGridColor;
+		private System.Windows.Forms.Button btnMinorGridColor;
+		private System.Windows.Forms.TabPage tabPage4;
+		private System.Windows.Forms.ComboBox cmbLegendSymbol;
+		private System.Windows.Forms.Label label38;
+		private System.Windows.Forms.Panel pnlLegendColor;
+		private System.Windows.Forms.Panel pnlLegendFontColor;
+		private System.Windows.Forms.Button btnLegendFontColor;
+		private System.Windows.Forms.ComboBox cmbLegendLocation;
+		private System.Windows.Forms.Label label16;
+		private System.Windows.Forms.Button btnLegendColor;
+		private System.Windows.Forms.Button btnLegendFont;
+		private System.Windows.Forms.CheckBox chkLegendVisible;
+		private System.Windows.Forms.TabPage tabPage5;
+		private System.Windows.Forms.Panel pnlXAxisLabelColor;
+		private System.Windows.Forms.Button btnXAxisLabelColor;
+		private System.Windows.Forms.GroupBox GroupBox7;
+		private System.Windows.Forms.CheckBox chkCenterLabels;
+		private System.Windows.Forms.ComboBox cmbXAxisType;
+		private System.Windows.Forms.Label label6;
+		private System.Windows.Forms.DateTimePicker dtXMax;
+		private System.Windows.Forms.DateTimePicker dtXMin;
+		private System.Windows.Forms.CheckBox chkXDateMode;
+		private System.Windows.Forms.NumericUpDown numXMaximum;
+		private System.Windows.Forms.NumericUpDown numXMinimum;
+		private System.Windows.Forms.Label Label19;
+		private System.Windows.Forms.Label Label20;
+		private System.Windows.Forms.CheckBox chkXAutoScale;
+		private System.Windows.Forms.GroupBox groupBox4;
+		private System.Windows.Forms.Panel pnlXAxisMinorTickColor;
+		private System.Windows.Forms.Button btnXAxisMinorTickColor;
+		private System.Windows.Forms.NumericUpDown numXAxisMinorTickCount;
+		private System.Windows.Forms.Label label5;
+		private System.Windows.Forms.Button btnXAxisLabelFont;
+		private System.Windows.Forms.TextBox txtXAxisLabel;
+		private System.Windows.Forms.Label label11;
+		private System.Windows.Forms.GroupBox groupBox5;
+		private System.Windows.Forms.Panel pnlXAxisMajorTickLabelColor;
+		private System.Windows.Forms.Panel pnlXAxisMajorTickColor;
+		private System.Windows.Forms.Button btnXAxisTickLabelFont;
+		private System.Windows.Forms.Button btnXAxisMajorTickLabelColor;
+		private System.Windows.Forms.NumericUpDown numXAxisMajorTickPrecision;
+		private System.Windows.Forms.Label label9;
+		private System.Windows.Forms.Button btnXAxisMajorTickColor;
+		private System.Windows.Forms.NumericUpDown numXAxisMajorTickCount;
+		private System.Windows.Forms.Label label10;
+		private System.Windows.Forms.GroupBox groupBox12;
+		private System.Windows.Forms.DateTimePicker dtXAxisScrollbarMax;
+		private System.Windows.Forms.DateTimePicker dtXAxisScrollbarMin;
+		private System.Windows.Forms.CheckBox chkXAxisScrollbarVisible;
+		private System.Windows.Forms.NumericUpDown numXAxisScrollbarMax;
+		private System.Windows.Forms.NumericUpDown numXAxisScrollbarMin;
+		private System.Windows.Forms.Label label31;
+		private System.Windows.Forms.Label label32;
+		private System.Windows.Forms.TabPage tabPage6;
+		private System.Windows.Forms.Panel pnlYLeftAxisLabelColor;
+		private System.Windows.Forms.GroupBox groupBox13;
+		private System.Windows.Forms.CheckBox chkYLeftAxisScrollbarVisible;
+		private System.Windows.Forms.NumericUpDown numYLeftAxisScrollbarMax;
+		private System.Windows.Forms.NumericUpDown numYLeftAxisScrollbarMin;
+		private System.Windows.Forms.Label label30;
+		private System.Windows.Forms.Label label33;
+		private System.Windows.Forms.CheckBox chkYLeftAxisVisible;
+		private System.Windows.Forms.Button btnYLeftAxisLabelColor;
+		private System.Windows.Forms.GroupBox groupBox3;
+		private System.Windows.Forms.ComboBox cmbYLeftAxisType;
+		private System.Windows.Forms.Label label7;
+		private System.Windows.Forms.NumericUpDown numYLeftAxisMax;
+		private System.Windows.Forms.NumericUpDown numYLeftAxisMin;
+		private System.Windows.Forms.Label label8;
+		private System.Windows.Forms.Label label12;
+		private System.Windows.Forms.CheckBox chkYLeftAxisAutoscale;
+		private System.Windows.Forms.GroupBox groupBox6;
+		private System.Windows.Forms.Panel pnlYLeftAxisMinorTickColor;
+		private System.Windows.Forms.Button btnYLeftAxisMinorTickColor;
+		private System.Windows.Forms.NumericUpDown numYLeftAxisMinorTickCount;
+		private System.Windows.Forms.Label label13;
+		private System.Windows.Forms.Button btnYLeftAxisLabelFont;
+		private System.Windows.Forms.TextBox txtYLeftAxisLabel;
+		private System.Windows.Forms.Label label18;
+		private System.Windows.Forms.GroupBox groupBox8;
+		private System.Windows.Forms.Panel pnlYLeftAxisTickLabelColor;
+		private System.Windows.Forms.Panel pnlYLeftAxisMajorTickColor;
+		private System.Windows.Forms.Button btnYLeftAxisTickLabelFont;
+		private System.Windows.Forms.Button btnYLeftAxisTickLabelColor;
+		private System.Windows.Forms.NumericUpDown numYLeftAxisTickPrecision;
+		private System.Windows.Forms.Label label21;
+		private System.Windows.Forms.Button btnYLeftAxisMajorTickColor;
+		private System.Windows.Forms.NumericUpDown numYLeftAxisMajorTickCount;
+		private System.Windows.Forms.Label label22;
+		private System.Windows.Forms.TabPage tabPage7;
+		private System.Windows.Forms.Panel pnlYRightAxisLabelColor;
+		private System.Windows.Forms.GroupBox groupBox14;
+		private System.Windows.Forms.CheckBox chkYRightAxisScrollbarVisible;
+		private System.Windows.Forms.NumericUpDown numYRightAxisScrollbarMax;
+		private System.Windows.Forms.NumericUpDown numYRightAxisScrollbarMin;
+		private System.Windows.Forms.Label label34;
+		private System.Windows.Forms.Label label35;
+		private System.Windows.Forms.CheckBox chkYRightAxisVisible;
+		private System.Windows.Forms.Button btnYRightAxisLabelColor;
+		private System.Windows.Forms.Button btnYRightAxisLabelFont;
+		private System.Windows.Forms.TextBox txtYRightAxisLabel;
+		private System.Windows.Forms.GroupBox groupBox9;
+		private System.Windows.Forms.ComboBox cmbYRightAxisType;
+		private System.Windows.Forms.NumericUpDown numYRightAxisMax;
+		private System.Windows.Forms.NumericUpDown numYRightAxisMin;
+		private System.Windows.Forms.CheckBox chkYRightAxisAutoscale;
+		private System.Windows.Forms.Label label23;
+		private System.Windows.Forms.Label label24;
+		private System.Windows.Forms.Label label25;
+		private System.Windows.Forms.GroupBox groupBox10;
+		private System.Windows.Forms.Panel pnlYRightAxisMinorTickColor;
+		private System.Windows.Forms.Button btnYRightAxisMinorTickColor;
+		private System.Windows.Forms.NumericUpDown numYRightAxisMinorTickCount;
+		private System.Windows.Forms.Label label26;
+		private System.Windows.Forms.Label label27;
+		private System.Windows.Forms.GroupBox groupBox11;
+		private System.Windows.Forms.Panel pnlYRightAxisTickLabelColor;
+		private System.Windows.Forms.Panel pnlYRightAxisMajorTickColor;
+		private System.Windows.Forms.Button btnYRightAxisTickLabelFont;
+		private System.Windows.Forms.Button btnYRightAxisTickLabelColor;
+		private System.Windows.Forms.NumericUpDown numYRightAxisTickPrecision;
+		private System.Windows.Forms.Button btnYRightAxisMajorTickColor;
+		private System.Windows.Forms.NumericUpDown numYRightAxisMajorTickCount;
+		private System.Windows.Forms.Label label28;
+		private System.Windows.Forms.Label label29;
+		private System.Windows.Forms.Button btnOK;
+		private System.Windows.Forms.Button btnApply;
+		private System.Windows.Forms.Button btnCancel;
+		private System.Windows.Forms.ColorDialog colorDialog1;
+		private System.Windows.Forms.FontDialog fontDialog1;
+		private System.Windows.Forms.OpenFileDialog openFileDialog1;
+
+		private Graph m_Graph;
+		private Border m_Border;
+		private Title m_Title;
+		private Grid m_MajorGrid;
+		private Grid m_MinorGrid;
+		private Legend m_Legend;
+		private Plot[] m_Plots;
+		private int m_PlotNumber;
+		private Color m_PlotBackgroundColor;
+		private XAxis m_XAxis;
+		private YAxis m_YLeftAxis;
+		private YAxis m_YRightAxis;
+		private AxisScrollbar m_XAxisScrollbar;
+		private AxisScrollbar m_YLeftAxisScrollbar;
+		private AxisScrollbar m_YRightAxisScrollbar;
+
+		public GraphPpg()
+		{
+			InitializeComponent();
+			// The border items follow the switches in LoadControls and ReadControls, the axis
+			// items YAxisIndex; the others are listed by enum value, as SelectedIndex is cast.
+			cmbBorderStyle.Items.AddRange(new object[] {"None", "FixedSingle", "Fixed3D"});
+			cmbPlotAxis.Items.AddRange(new object[] {"Left", "Right"});
+			AddItems(cmbPlotType, typeof(PlotType));
+			AddItems(cmbSymbol, typeof(Symbol));
+			AddItems(cmbLegendLocation, typeof(LegendPlacement));
+			AddItems(cmbLegendSymbol, typeof(LegendSymbol));
+			AddItems(cmbXAxisType, typeof(AxisType));
+			AddItems(cmbYLeftAxisType, typeof(AxisType));
+			AddItems(cmbYRightAxisType, typeof(AxisType));
+		}
+
+		/// <summary>
+		/// One item a value from 0 up, named by the first name declared for it rather than an alias.
+		/// </summary>
+		private static void AddItems(ComboBox cmb, Type enumType)
+		{
+			System.Reflection.FieldInfo[] fields = enumType.GetFields(System.Reflection.BindingFlags.Public | System.Reflection.BindingFlags.Static);
+			for (int i = 0; Enum.IsDefined(enumType, i); i++)
+			{
+				cmb.Items.Add(Array.Find(fields, f => (int)f.GetValue(null) == i).Name);
+			}
+		}
+
+		/// <summary>
+		/// Clean up any resources being used.
+		/// </summary>
+		protected override void Dispose( bool disposing )
+		{
+			if( disposing && components != null )
+			{
+				components.Dispose();
+			}
+			base.Dispose( disposing );
+		}
+
 		#region Windows Form Designer generated code
 		/// <summary>
 		/// Builds every tab and control; layout stays suspended until the final ResumeLayout calls.

@@ -265,6 +265,7 @@ namespace Dratalin.GI
 			g.FillRectangle(br, 0,0, cx,cy);
 			// The same brush is reused for the shape after the background fill.
 			br.Color = m_color;
+			Pen pen = new Pen(m_color);
 
 			switch(symbol)
 			{
@@ -290,6 +291,16 @@ namespace Dratalin.GI
 				case Symbol.Square:
 					g.FillRectangle(br, 0,0, cx,cy);
 					break;
+				case Symbol.OpenSquare:
+					g.DrawRectangle(pen, 0, 0, cx-1, cy-1);
+					break;
+				case Symbol.OpenTriangle:
+					g.DrawPolygon(pen, new Point[] {new Point(cx/2, 0), new Point(cx-1, cy-1), new Point(0, cy-1)});
+					break;
+				case Symbol.plus:
+					g.DrawLine(pen, cx/2, 0, cx/2, cy-1);
+					g.DrawLine(pen, 0, cy/2, cx-1, cy/2);
+					break;
 				case Symbol.Triangle:
 					Point [] pts3 = {new Point(cx/2, 0),
 						new Point(cx-1, cy-1),
@@ -301,6 +312,7 @@ namespace Dratalin.GI
 					break;
 			}
 
+			pen.Dispose();
 			br.Dispose();
 			g.Dispose();
 
