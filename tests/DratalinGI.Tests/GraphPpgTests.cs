@@ -4,6 +4,16 @@ using Xunit;
 
 namespace DratalinGI.Tests
 {
+	/// <summary>
+	/// Mono's Windows Forms crashes when a shown form and another test's controls live on two
+	/// threads at once, so this runs alone.
+	/// </summary>
+	[CollectionDefinition("GraphPpg", DisableParallelization = true)]
+	public class GraphPpgCollection
+	{
+	}
+
+	[Collection("GraphPpg")]
 	public class GraphPpgTests
 	{
 		private static T Find<T>(Form form, string name) where T : Control
