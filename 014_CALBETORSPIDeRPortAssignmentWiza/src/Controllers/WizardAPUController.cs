@@ -281,7 +281,7 @@ namespace CALBETOR.SPIDeR.PortAssignmentWizard.Controllers
                         throw new APUFirmwareNotSupportedException(m_CachedAPUInfo.DSPVersion);
                     }
 
-                    if (APUInfo.CenterPointsMapFeatureSupport != FeatureSupport.Supported)
+                    if (APUInfo.CenterPointsMapFeatureSupport != FeatureSupport.Full)
                     {
                         throw new ZoneReorderingNotSupportedException();
                     }
@@ -300,7 +300,7 @@ namespace CALBETOR.SPIDeR.PortAssignmentWizard.Controllers
                         {
                             m_DistributionBox = new FD504DistributionBox();
                         }
-                        else if (APUInfo.DistributionBoxType == DistributionBoxTypes.DSRAPU_DB32)
+                        else if (APUInfo.DistributionBoxType == DistributionBoxTypes.DB32)
                         {
                             m_DistributionBox = new DB32DistributionBox();
                         }
@@ -596,7 +596,7 @@ namespace CALBETOR.SPIDeR.PortAssignmentWizard.Controllers
                     // There are at most 60 one-second sleeps before giving up. The status is
                     // re-read after each sleep, so a unit that is already calibrated skips the
                     // loop.
-                    while (delayed < timeout && status.BiasStatus != BiasStatuses.Calibrated)
+                    while (delayed < timeout && status.BiasStatus != BiasStatuses.Achieve)
                     {
                         Thread.Sleep(refreshInterval);
                         status = APU.GetApuStatus();
@@ -611,12 +611,12 @@ namespace CALBETOR.SPIDeR.PortAssignmentWizard.Controllers
                         delayed = delayed + refreshInterval;
                     }
 
-                    if (status.BiasStatus != BiasStatuses.Calibrated)
+                    if (status.BiasStatus != BiasStatuses.Achieve)
                     {
                         throw new UnableToConfigureAPUException();
                     }
 
-                    if (APUInfo.CenterPointsMapFeatureSupport == FeatureSupport.Supported)
+                    if (APUInfo.CenterPointsMapFeatureSupport == FeatureSupport.Full)
                     {
                         // The APU wants the indices of the zones in the order we've added them, which is an enumerated
                         // list of zone positions, essentially. The i'th zone on the cable has an index of i.

@@ -286,7 +286,7 @@ namespace CALBETOR.SPIDeR.PortAssignmentWizard.Views
 				  {
 					  // PortAssignmentException messages are shown as they are; anything else is
 					  // wrapped in the unknown error text.
-					  var errorText = string.Format(Globalization.Resources.UnknownErrorText_ExMsg, ex.Message);
+					  var errorText = string.Format(Globalization.Resources.UnknownErrorText_ExMsg, m_PortAssignerController.NextZoneId, ex.Message);
 					  ShowError(errorText);
 				  }
 			  });

@@ -172,7 +172,7 @@ namespace CALBETOR.SPIDeR.PortAssignmentWizard.Views
 					{
 						// Errors other than PortAssignmentException are shown through the
 						// localized unknown-error text.
-						string errorText = string.Format(CALBETOR.SPIDeR.PortAssignmentWizard.Globalization.Resources.UnknownErrorText_ExMsg, ex.Message);
+						string errorText = string.Format(CALBETOR.SPIDeR.PortAssignmentWizard.Globalization.Resources.UnknownErrorText_ExMsg, m_PortAssignerController.NextZoneId, ex.Message);
 						ShowError(errorText);
 					}
 					finally

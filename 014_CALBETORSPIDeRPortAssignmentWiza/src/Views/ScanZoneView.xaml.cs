@@ -346,7 +346,7 @@ namespace CALBETOR.SPIDeR.PortAssignmentWizard.Views
                 }
                 catch (Exception ex)
                 {
-                    string errorText = string.Format(Globalization.Resources.UnknownErrorText_ExMsg, ex.Message);
+                    string errorText = string.Format(Globalization.Resources.UnknownErrorText_ExMsg, m_PortAssignerController.NextZoneId, ex.Message);
                     ShowError(errorText);
                 }
             });

@@ -276,7 +276,7 @@ namespace CALBETOR.SPIDeR.PortAssignmentWizard.Views
                     }
                     catch (Exception ex)
                     {
-                        var errorMessage = string.Format(Globalization.Resources.UnknownErrorText_ExMsg, ex.Message);
+                        var errorMessage = string.Format(Globalization.Resources.UnknownErrorText_ExMsg, m_PortAssignerController.NextZoneId, ex.Message);
 
                         this.ShowError(errorMessage);
                     }
@@ -344,7 +344,7 @@ namespace CALBETOR.SPIDeR.PortAssignmentWizard.Views
                     }
                     catch (Exception ex)
                     {
-                        var errorMessage = string.Format(Globalization.Resources.UnknownErrorText_ExMsg, ex.Message);
+                        var errorMessage = string.Format(Globalization.Resources.UnknownErrorText_ExMsg, m_PortAssignerController.NextZoneId, ex.Message);
 
                         this.ShowError(errorMessage);
                     }
