@@ -67,6 +67,7 @@ namespace DeviceStandIn
 			var unit = new Unit(data => Write(master, data)) { Firmware = firmware };
 			var buffer = new byte[4096];
 			var line = new StringBuilder();
+			char last = '\0';
 			while (true)
 			{
 				int n = (int)Libc.read(master, buffer, (IntPtr)buffer.Length);
@@ -77,14 +78,16 @@ namespace DeviceStandIn
 				}
 				for (int i = 0; i < n; i++)
 				{
+					// A line ends with CR, LF or CRLF; an empty line counts too (it ends a stream).
 					char c = (char)buffer[i];
 					if (c != '\r' && c != '\n')
 						line.Append(c);
-					else if (line.Length > 0)
+					else if (c == '\r' || last != '\r')
 					{
 						unit.Dispatch(line.ToString());
 						line.Clear();
 					}
+					last = c;
 				}
 			}
 		}

@@ -1,6 +1,7 @@
 // Device stand-in: the simulated unit (APU) that answers on the pseudo-terminal. A plain stand-in
 // for the hardware, written from the suite's callers (001 APUInterface and ConfigScreen, SpiderConfig's
 // sweep reader, 009 SPIDeR and SPIDeRCommands); it is not the unit's firmware.
+// SpiderViewCommands.cs holds what SpiderView and its components send.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -16,7 +17,7 @@ namespace DeviceStandIn
 	/// which is sent followed by the prompt; handlers that stream write through Send themselves.
 	/// Any new line ends a running stream first.
 	/// </summary>
-	class Unit
+	partial class Unit
 	{
 		public const string Prompt = "\r\n>";
 		static readonly CultureInfo Inv = CultureInfo.InvariantCulture;
@@ -86,6 +87,7 @@ namespace DeviceStandIn
 				// 009 stops a stream with a line holding only "?".
 				{ "?", a => "" },
 			};
+			AddSpiderViewCommands();
 		}
 
 		/// <summary>The factory values; a new unit has no center points of its own yet.</summary>
@@ -102,6 +104,7 @@ namespace DeviceStandIn
 			centerPointMap = new[] { 0, 1, 2 };
 			dac = new Dictionary<int, int>();
 			clockOffset = TimeSpan.Zero;
+			ResetSpiderView();
 		}
 
 		public void Dispatch(string line)
@@ -266,16 +269,24 @@ namespace DeviceStandIn
 			Send(bytes.ToArray());
 		}
 
-		/// <summary>009's RAWCOL frame: 128 uint16 samples around 32767, a status word, the sync 00 FF.</summary>
+		/// <summary>
+		/// The RAWCOL frame of 009 and SpiderView's time graph: 128 uint16 samples around 32767, as
+		/// loud as the zone's spectrum, the zone's status word, the sync 00 FF. 50 frames a second,
+		/// so the zones' spectral frames advance every fifth.
+		/// </summary>
 		void SendTimeDomainFrame(int zone, int frame)
 		{
+			if (frame % 5 == 0)
+				Tick();
+			double amplitude = Math.Min(30000, 2000 + 150 * ZoneSignal(zone));
 			var bytes = new List<byte>();
 			for (int i = 0; i < 128; i++)
 			{
 				double t = (frame * 128 + i) * 2 * Math.PI / (16 + zone);
-				bytes.AddRange(BitConverter.GetBytes((ushort)(32767 + 8000 * Math.Sin(t) + random.Next(-500, 500))));
+				bytes.AddRange(BitConverter.GetBytes((ushort)(32767 + amplitude * Math.Sin(t) + random.Next(-500, 500))));
 			}
-			bytes.AddRange(new byte[] { 0, 0, 0x00, 0xFF });
+			bytes.AddRange(BitConverter.GetBytes(ZoneStatus(zone)));
+			bytes.AddRange(new byte[] { 0x00, 0xFF });
 			Send(bytes.ToArray());
 			Thread.Sleep(20);
 		}

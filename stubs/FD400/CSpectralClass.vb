@@ -49,7 +49,7 @@ Public Class CSpectralClass
                 Case eLiveType.lvlSpectral, eLiveType.ltZone
                     oSerial.Stream("SPEC " & Index, SPECSIZE, DataType)
                 Case eLiveType.lvlTime
-                    oSerial.Stream("RAWCOL " & Index, 262, DataType)
+                    oSerial.Stream("RAWCOL " & Index, 260, DataType)
                 Case eLiveType.luCable
                     oSerial.Stream("CABLE", 106, DataType)
                 Case eLiveType.luStatus
