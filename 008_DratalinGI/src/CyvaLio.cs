@@ -60,6 +60,7 @@ namespace Dratalin.GI
 		/// Each zoom-in saves the six axis limits (X, left Y, right Y) here.
 		/// </summary>
 		protected ArrayList		m_zoomStack			= new ArrayList();
+		protected double[]		m_xSpread;
 		protected bool			m_dragging			= false;
 		protected Point			m_dragStart;
 		protected Point			m_dragEnd;
@@ -246,7 +247,19 @@ namespace Dratalin.GI
 		public double[,] YValues
 		{
 			get{return m_yValues;}
-			set{m_yValues = value;Changed();}
+			set
+			{
+				// A new array is spread over the normal X range it is given in; the same array
+				// given again keeps that spread, so later axis changes only move the view over it.
+				if (value != m_yValues)
+				{
+					double min, max;
+					NormalXRange(out min, out max);
+					m_xSpread = new double[] { min, max };
+				}
+				m_yValues = value;
+				Changed();
+			}
 		}
 
 		/// <summary>
@@ -706,7 +719,7 @@ namespace Dratalin.GI
 
 		/// <summary>
 		/// The X value of a sample: from XSeriesValues when given, else spread evenly over the
-		/// normal X range, or centred in equal slots for column plots.
+		/// X range its YValues array was given in, or centred in equal slots for column plots.
 		/// </summary>
 		private double XValue(int plot, int sample, int count, bool slots)
 		{
@@ -717,8 +730,7 @@ namespace Dratalin.GI
 					return double.NaN;
 				return xs[Math.Min(plot, xs.GetLength(0) - 1), sample];
 			}
-			double min, max;
-			NormalXRange(out min, out max);
+			double min = m_xSpread[0], max = m_xSpread[1];
 			if (slots)
 				return min + (sample + 0.5) * (max - min) / count;
 			if (count < 2)
@@ -941,9 +953,7 @@ namespace Dratalin.GI
 			float slot = (float)m_plotRect.Width / pts.Length;
 			if (m_xSeriesValues == null)
 			{
-				double min, max;
-				NormalXRange(out min, out max);
-				slot = Math.Abs(XPixel(max) - XPixel(min)) / pts.Length;
+				slot = Math.Abs(XPixel(m_xSpread[1]) - XPixel(m_xSpread[0])) / pts.Length;
 			}
 			float step = slot * 0.8f / count, width = Math.Max(1f, step);
 			for (int i = 0; i < pts.Length; i++)

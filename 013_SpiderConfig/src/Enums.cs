@@ -26,4 +26,13 @@ namespace SpiderConfig
         FILE_ONLY = 0,
         ALL_FUNCTIONS = 1,
     }
+
+    /// <summary>
+    /// Results of APUInterface.GetAPUStatus, which returns how many status values the unit sent.
+    /// A full answer (status, mode, bias) means the unit is still being polled while it adjusts.
+    /// </summary>
+    static class TE_COM_Command_Status
+    {
+        public const int STAT_BUSY = 3;
+    }
 }

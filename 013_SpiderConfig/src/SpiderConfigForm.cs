@@ -268,7 +268,7 @@ namespace SpiderConfig
             // from it.
             SYS_ApplicationDir = new DirectoryInfo(Directory.GetCurrentDirectory());
             DirectoryInfo dirCommonAppData = new DirectoryInfo(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData));
-            SYS_AppData_Common = new DirectoryInfo(dirCommonAppData.FullName + @"\" + Application.ProductName);
+            SYS_AppData_Common = new DirectoryInfo(Path.Combine(dirCommonAppData.FullName, Application.ProductName));
             // A failure to create the folder is ignored; SYS_LoadSettings then finds no file and
             // uses simple mode.
             if (!SYS_AppData_Common.Exists)
@@ -284,7 +284,7 @@ namespace SpiderConfig
                 }
             }
             
-			SYS_LoadSettings(SYS_AppData_Common.FullName + @"\config.ini");
+			SYS_LoadSettings(Path.Combine(SYS_AppData_Common.FullName, "config.ini"));
 			
 			ptxLogo.Image = imlLogo.Images[0];
 			
@@ -324,11 +324,17 @@ namespace SpiderConfig
 
 			zoneGrid.Setup();
 			
-			// The form stays disabled until tmrStartup fires 500 ms later and shows the connection
-			// dialog, so the dialog is not opened from inside Load.
-			Enabled = false;
+			// The form stays disabled (from SpiderConfig_Shown) until tmrStartup fires 500 ms later
+			// and shows the connection dialog, so the dialog is not opened from inside Load.
 			tmrStartup.Enabled = true;
 		    IsActionLogVisibile = false;
+		}
+
+		private void SpiderConfig_Shown(object sender, EventArgs e)
+		{
+			// Disabled once shown, not in Load: Mono never enables again the window of a main form
+			// that was disabled before it showed, and its controls then take no mouse input.
+			Enabled = false;
 		}
 		
 		/// <summary>
@@ -2629,6 +2635,7 @@ namespace SpiderConfig
             FileMenu.Enabled = true;
             GraphMenu.Enabled = true;
             APUMenu.Enabled = true;
+            APUFunctions(true);
             m_ResetZoneOrderButton.Enabled = true;
             advancedToolStripMenuItem.Enabled = true;
         }
@@ -4001,6 +4008,8 @@ namespace SpiderConfig
             this.Graph.ZoomOutMenu = "Zoom Out";
             this.Graph.BeforePlotPaint += new System.Windows.Forms.PaintEventHandler(this.Graph_BeforePlotPaint);
             this.Graph.MouseMove += new System.Windows.Forms.MouseEventHandler(this.Graph_MouseMove);
+            this.Graph.MouseLeave += new System.EventHandler(this.Graph_MouseLeave);
+            this.Graph.DoubleClick += new System.EventHandler(this.Graph_DoubleClick);
             // 
             // TrailBox
             // 
@@ -4403,6 +4412,7 @@ namespace SpiderConfig
             this.Activated += new System.EventHandler(this.SpiderConfig_Activated);
             this.FormClosing += new System.Windows.Forms.FormClosingEventHandler(this.SpiderConfig_FormClosing);
             this.Load += new System.EventHandler(this.SpiderConfig_Load);
+            this.Shown += new System.EventHandler(this.SpiderConfig_Shown);
             this.KeyDown += new System.Windows.Forms.KeyEventHandler(this.SpiderConfig_KeyDown);
             this.contextMenuHelp.ResumeLayout(false);
             this.NewAPUBox.ResumeLayout(false);

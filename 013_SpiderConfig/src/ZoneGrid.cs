@@ -473,6 +473,10 @@ namespace SpiderConfig
                 return;
             }
 
+            // The zone of the row that stops being a reflector (the removed one, or the one
+            // promoted to Reference or Noise Floor) is freed, so the zones above it move down one.
+            int freed_zone = A_GridData[rem_index == 0 ? 1 : (rem_index == Count - 1 ? rem_index - 1 : rem_index)].Zone_inf.ZoneIndex;
+
             // The highest-numbered zone is dropped, and the remaining zones are renumbered down
             // below.
             A_ZoneNames.RemoveAt(A_ZoneNames.Count - 1);
@@ -501,9 +505,8 @@ namespace SpiderConfig
             for (int i = 1; i < (A_GridData.Count - 1); i++)
             {
                 A_GridData[i].Reflection_name = Convert.ToString(i);
-                // Zones at or above rem_index move down one; FindZoneInfoWrap looks them up by
-                // zone number, not position.
-                if (A_GridData[i].Zone_inf.ZoneIndex >= rem_index)
+                // FindZoneInfoWrap looks the zones up by number, not position.
+                if (A_GridData[i].Zone_inf.ZoneIndex > freed_zone)
                     A_GridData[i].Zone_inf = FindZoneInfoWrap(A_ZoneNames, A_GridData[i].Zone_inf.ZoneIndex-1).ZoneInf;
             }
             MarkConflictingCells();
