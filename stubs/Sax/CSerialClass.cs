@@ -135,14 +135,11 @@ namespace Sax
         /// </summary>
         public void Stream(string WriteStr, int NumStreamBytes, int ID)
         {
-            if (m_Reader != null)
-            {
-                // An empty line ends the running stream; its last bytes and the unit's prompt
-                // must not start the new stream's first chunk.
-                StopStream();
-                WriteLine("");
-                Thread.Sleep(200);
-            }
+            // An empty line ends a running stream; its last bytes and the unit's replies so far
+            // (a Write's prompt too) must not start the new stream's first chunk.
+            StopStream();
+            WriteLine("");
+            Thread.Sleep(200);
             m_Port.DiscardInBuffer();
             WriteLine(WriteStr);
 
