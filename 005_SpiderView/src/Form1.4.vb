@@ -209,7 +209,7 @@ err_exit:
                     LastPos = Sadjust.LastIndexOf(">")
 
                     If CommaPos <> -1 And LastPos > 192 Then  ' If got Spec adjust
-                        Sadjust = Sadjust.Substring(CommaPos, LastPos - 1)
+                        Sadjust = Sadjust.Substring(CommaPos, LastPos - CommaPos)
                         oSerial.Write("SPECADJUST " & CStr(t) & " " & Sadjust & vbCrLf)
                     End If
 

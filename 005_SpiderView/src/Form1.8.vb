@@ -213,7 +213,9 @@ Partial Public Class Form1
         ' with no help shown opens nothing.
         If hprHelpProvider.GetShowHelp(chsHelpPopup.SourceControl) Then
             Dim helpKeyword As String = hprHelpProvider.GetHelpKeyword(chsHelpPopup.SourceControl)
-            Help.ShowHelp(frmHelpDummy, hprHelpProvider.HelpNamespace, HelpNavigator.Topic, helpKeyword)
+            ' This overload opens the keyword as a topic, as HelpNavigator.Topic does; Mono's overload
+            ' that takes a HelpNavigator does nothing.
+            Help.ShowHelp(frmHelpDummy, hprHelpProvider.HelpNamespace, helpKeyword)
         End If
     End Sub
 
@@ -223,7 +225,7 @@ Partial Public Class Form1
     End Sub
     Private Sub HelpToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpToolStripMenuItem1.Click
 
-        Help.ShowHelp(frmHelpDummy, hprHelpProvider.HelpNamespace, HelpNavigator.Topic, "html\hs10.htm")
+        Help.ShowHelp(frmHelpDummy, hprHelpProvider.HelpNamespace, "html\hs10.htm")
 
     End Sub
 

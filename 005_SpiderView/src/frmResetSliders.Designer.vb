@@ -1,3 +1,4 @@
+<Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmResetSliders
     Inherits System.Windows.Forms.Form
 

@@ -113,6 +113,8 @@ Friend NotInheritable Class ViewRun
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If Form IsNot Nothing AndAlso Not Form.IsDisposed Then
+            ' Form1 leaves its timers to the end of the process, which a test run outlives.
+            Form.TMR_WriteNotify.Enabled = False
             Form.Close()
             Form.Dispose()
         End If
