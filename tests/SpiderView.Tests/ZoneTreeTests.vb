@@ -47,14 +47,42 @@ Public Class ZoneTreeTests
         Using run As New ViewRun()
             ThreeZones(run, "1,1,1")
             Dim zone As TreeNode = run.Form.TreeViewZone.Nodes(0).Nodes(1)
-            run.Form.TreeViewZone.SelectedNode = zone
-            Raise(run.Form.TreeViewZone, "OnPreviewKeyDown", New PreviewKeyDownEventArgs(Keys.F2))
-            run.Form.TreeViewZone.Controls.OfType(Of TextBox)().Single().Text = "gate"
-            zone.EndEdit(False)
+            Rename(run, zone, "gate")
             Assert.Equal("GATE", zone.Text)
             Assert.Equal("GATE", run.Query("?ZONENAME 2", "ZONENAME=2,"))
             Assert.Empty(run.Messages)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub OfflineARenameGoesToTheFileAndADuplicateIsRefused()
+        Using run As New ViewRun()
+            ThreeZones(run, "1,1,1")
+            Dim file As String = Path.Combine(run.Folder, "site.prm")
+            run.FileName = file
+            run.Form.LoadSettingsToolStripMenuItem.PerformClick()
+            run.Presses.Enqueue({"APU Connection", "Disconnect"})
+            run.Presses.Enqueue({"APU Connection", "Close"})
+            run.Answers("Use File-only mode?") = "Yes"
+            run.Form.ConnectionToolStripMenuItem1.PerformClick()
+            run.Form.RestoreSettingsToolStripMenuItem.PerformClick()
+            Dim zones As TreeNodeCollection = run.Form.TreeViewZone.Nodes(0).Nodes
+            Rename(run, zones(1), "gate")
+            Assert.Contains("ZONENAME 2=GATE", IO.File.ReadAllText(file))
+            Rename(run, zones(2), "Gate")
+            Assert.Equal("Zone 3", zones(2).Text)
+            Assert.Equal("XML Zone Name: Invalid XML zone name." & vbCr & "Duplicate zone names are not allowed", run.Messages.Last())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' F2 on the zone, and the new name typed into its label.
+    ''' </summary>
+    Private Shared Sub Rename(ByVal run As ViewRun, ByVal zone As TreeNode, ByVal name As String)
+        run.Form.TreeViewZone.SelectedNode = zone
+        Raise(run.Form.TreeViewZone, "OnPreviewKeyDown", New PreviewKeyDownEventArgs(Keys.F2))
+        run.Form.TreeViewZone.Controls.OfType(Of TextBox)().Single().Text = name
+        zone.EndEdit(False)
     End Sub
 
 End Class
