@@ -37,7 +37,7 @@ Partial Public Class Form1
   ''' </summary>
   Private Sub Avg()
     On Error GoTo ErrorHandler
-    Dim i, j As Integer
+    Dim i, j, First, Last As Integer
     Dim Data As Object
 
 
@@ -46,7 +46,9 @@ Partial Public Class Form1
     For i = 0 To 60
       AvgFreqData(0, i) = 0.0#
     Next i
-    For j = VertMarkerReplayTimeLeft.Index To VertMarkerReplayTimeRight.Index
+    ' The right marker's last place, 100, stands past the last record (TENSECONDS).
+    Last = Min(VertMarkerReplayTimeRight.Index, TENSECONDS) : First = Min(VertMarkerReplayTimeLeft.Index, Last)
+    For j = First To Last
       Data = oSpec.Data(CShort(j))
       For i = 1 To 60
         AvgFreqData(0, i) = AvgFreqData(0, i) + Data(i - 1)
@@ -55,7 +57,7 @@ Partial Public Class Form1
     For i = 1 To 60
       ' The divisor counts the time markers' records inclusively and is never zero, because the
       ' left marker is clamped so it cannot pass the right one.
-      AvgFreqData(0, i) = AvgFreqData(0, i) / (VertMarkerReplayTimeRight.Index - VertMarkerReplayTimeLeft.Index + 1)
+      AvgFreqData(0, i) = AvgFreqData(0, i) / (Last - First + 1)
     Next i
 ErrorHandler:
   End Sub

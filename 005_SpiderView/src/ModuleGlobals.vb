@@ -693,7 +693,7 @@ FilterError:
 
         'Find all sequence numbers of full files
         For Each temp In allfiles1
-            filters = (temp.Substring(temp.LastIndexOf("\") + 1)).Split(CChar("."))
+            filters = (temp.Substring(temp.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)).Split(CChar("."))
             ' Only names with exactly four dot-separated fields are counted. A file head that
             ' contains a dot gives more fields and is skipped. The number taken is the third
             ' field.
@@ -712,7 +712,7 @@ FilterError:
         Dim arrayOfIntegers2(ppupperbound) As Integer
         'Find all sequence numbers of preprocessed files
         For Each temp In allfiles2
-            filters = (temp.Substring(temp.LastIndexOf("\") + 1)).Split(CChar("."))
+            filters = (temp.Substring(temp.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)).Split(CChar("."))
             ' The ".txt" suffix adds a fifth field, so the offset from the end is 2 here. That
             ' points at the same third field as for full files.
             If filters.Length = 5 Then
@@ -754,20 +754,21 @@ FilterError:
         Dim dirname As String
         Dim fullpath() As String
 
-        fullpath = Split(path, "\")
+        fullpath = Split(path, IO.Path.DirectorySeparatorChar)
         filename = fullpath(fullpath.GetUpperBound(0))
         filenamenozone = Split(filename, ".")
         nameonly = filenamenozone(0)
 
-        location = (path.LastIndexOf("\") + 1)
+        location = (path.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
         dirname = path.Remove(location, (path.Length - location))
         filename = nameonly & ".*.calbetor"
 
         dirpath = Directory.GetFiles(dirname, filename)
+        Array.Sort(dirpath)
 
         For Each filename In dirpath
             If filename = path Then
-                ' The order of neighbouring files is whatever Directory.GetFiles returns. The
+                ' Neighbouring files are taken in name order, as sorted above. The
                 ' match is an exact string compare, so path must be written the way GetFiles
                 ' writes it. When path is the last file, index + 1 is out of range and the error
                 ' jumps to the label, so "" is returned.
@@ -797,16 +798,17 @@ NextAvailError:
         Dim dirname As String
         Dim fullpath() As String
 
-        fullpath = Split(path, "\")
+        fullpath = Split(path, IO.Path.DirectorySeparatorChar)
         filename = fullpath(fullpath.GetUpperBound(0))
         filenamenozone = Split(filename, ".")
         nameonly = filenamenozone(0)
 
-        location = (path.LastIndexOf("\") + 1)
+        location = (path.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
         dirname = path.Remove(location, (path.Length - location))
         filename = nameonly & ".*.calbetor"
 
         dirpath = Directory.GetFiles(dirname, filename)
+        Array.Sort(dirpath)
 
         For Each filename In dirpath
             If filename = path Then

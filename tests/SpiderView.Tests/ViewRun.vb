@@ -44,6 +44,7 @@ Friend NotInheritable Class ViewRun
             COM_ConfigScreen = New ConfigScreen
             CommOpen = False
             StartValid = False
+            EventCollReplay = New Collection : EventCollModelAPU = New Collection : EventCollModelModel = New Collection
             AddHandler responder.Tick, AddressOf Respond
             responder.Start()
             Form = New Form1
