@@ -56,7 +56,7 @@ Public Class RecordingTests
             run.Form.ButtonReplayOpen.PerformClick()
             Assert.Equal(oSpec.Time, run.Form.TextBoxReplayDate.Text)
             Dim frames = Enumerable.Range(0, 100).Select(Function(i) CType(oSpec.Data(CShort(i)), Byte())).ToArray()
-            For b As Integer = 0 To 59
+            For Each b As Integer In Enumerable.Range(0, 60)
                 Assert.Equal(frames.Average(Function(f) CDbl(f(b))), AvgFreqData(0, b + 1), 6)
             Next
             For i As Integer = 0 To 99
