@@ -30,13 +30,14 @@ Friend NotInheritable Class ViewRun
     Public ReadOnly Presses As New Queue(Of String())
     ''' <summary>The file the next file dialog chooses.</summary>
     Public FileName As String
-    ''' <summary>The user's data folder, removed at the end.</summary>
-    Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "SpiderView.Tests." & Guid.NewGuid().ToString("N"))
+    ''' <summary>The user's data folder, emptied at the start and at the end.</summary>
+    Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "SpiderView.Tests")
 
     Private ReadOnly responder As New Windows.Forms.Timer With {.Interval = 100}
     Private ReadOnly answered As New HashSet(Of Form)
 
     Public Sub New(ByVal ParamArray options() As String)
+        If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
         Directory.CreateDirectory(Folder)
         Unit = StandInUnit.Start(options)
         Try
@@ -122,7 +123,10 @@ Friend NotInheritable Class ViewRun
         responder.Dispose()
         COM_ConfigScreen.Dispose()
         Unit.Dispose()
+        ' Emptied, not removed: the program and Mono's file dialog open the folder they used last
+        ' again, and the dialog hangs on one that is gone.
         Directory.Delete(Folder, True)
+        Directory.CreateDirectory(Folder)
     End Sub
 
 End Class
