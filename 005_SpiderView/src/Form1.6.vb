@@ -55,8 +55,8 @@ Partial Public Class Form1
       Next i
     Next j
     For i = 1 To 60
-      ' The divisor counts the time markers' records inclusively and is never zero, because the
-      ' left marker is clamped so it cannot pass the right one.
+      ' The divisor counts the records added, First to Last inclusively; it is never zero, as
+      ' First is kept at or below Last.
       AvgFreqData(0, i) = AvgFreqData(0, i) / (Last - First + 1)
     Next i
 ErrorHandler:
