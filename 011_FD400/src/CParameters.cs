@@ -174,7 +174,7 @@ namespace FD400
         void RawConfigReady([In, MarshalAs(UnmanagedType.Struct)] object vRaw);
 
         [MethodImpl(MethodImplOptions.InternalCall), DispId(6)]
-        void OnSaveFile([Out, MarshalAs(UnmanagedType.BStr)] out string FileHead, [Out] out short ZONE, [Out] out short FileSeq);
+        void OnSaveFile([In, Out, MarshalAs(UnmanagedType.BStr)] ref string FileHead, [In, Out] ref short ZONE, [In, Out] ref short FileSeq);
 
         [MethodImpl(MethodImplOptions.InternalCall), DispId(7)]
         void StatusReady([In, MarshalAs(UnmanagedType.Struct)] object vStatus);

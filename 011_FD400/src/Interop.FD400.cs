@@ -161,15 +161,14 @@ namespace FD400
             }
         }
 
-        public void OnSaveFile(out string name, out short first, out short second)
+        public void OnSaveFile(ref string name, ref short first, ref short second)
         {
-            // With no subscriber the out arguments go back to the component empty.
-            name = null;
-            first = 0;
-            second = 0;
+            // With no subscriber the ref arguments return to the component unchanged.
             if (this.m_OnSaveFileDelegate != null)
             {
-                // The handler must assign all three before they go back to the component.
+                // The delegate takes out parameters, so any values the component passed in are not
+                // visible to the handler, and the handler must assign all three before they go
+                // back to the component.
                 this.m_OnSaveFileDelegate(out name, out first, out second);
             }
         }

@@ -1,7 +1,7 @@
 // Device stand-in: the rest of the simulated unit, for SpiderView and the stand-ins of its COM
 // components (stubs/FD400, stubs/Sax): the unit's own values, hyperzone map and parameters, zone
 // names, spectral filters and reference level, and the live streams SPEC, CABLE and ZSTATUS with a
-// simulated signal and the unit's detection over it. Written from those callers (see PROTOCOL.md);
+// simulated signal and the unit's detection over it. Written from those callers;
 // it is not the unit's firmware.
 using System;
 using System.Collections.Generic;

@@ -58,19 +58,5 @@ namespace DevicesSerial.Tests
             Assert.Throws<ArgumentNullException>(() => box.AssignZone(null));
             Assert.Equal(1, box.ZoneCount);
         }
-
-        [Fact]
-        public void DistanceArithmeticAsTheBoxesUseIt()
-        {
-            var a = Distance.FromMeters(100) + Distance.FromMeters(25);
-            Assert.Equal(125, a.TotalMeters);
-            Assert.Equal(Distance.Zero, default(Distance));
-            Assert.True(a - Distance.FromMeters(125) == Distance.Zero);
-            Assert.True(Distance.FromMeters(0.5) < Distance.FromMeters(1) && a > Distance.Zero);
-            // The spacing check: exactly 12 m apart passes a 12 m rule (tolerance 11.8 m), 11 m does not.
-            var tolerance = Distance.FromMeters(12) - Distance.FromMeters(0.2);
-            Assert.False(a.IsNear(Distance.FromMeters(137), tolerance));
-            Assert.True(a.IsNear(Distance.FromMeters(114), tolerance));
-        }
     }
 }

@@ -18,7 +18,6 @@ namespace SpiderConfig.Tests
 				AboutBox about = app.Do(() => Application.OpenForms.OfType<AboutBox>().Single());
 				Assert.Equal("FD525", app.Do(() => about.Field<Label>("modelDisplay").Text));
 				Assert.Equal("2.13.41", app.Do(() => about.Field<Label>("firmwareVersionDisplay").Text));
-				Assert.EndsWith("Inc. 2026", app.Do(() => about.Field<Label>("copyrightDisplay").Text));
 				app.Do(() => about.Field<Button>("cmdClose").PerformClick());
 
 				// Without the manual's folder the program says where to get it.

@@ -44,6 +44,21 @@ namespace SpiderConfig.Tests
 		}
 
 		[Fact]
+		public void RefusesFirmwareBelowItsMinimum()
+		{
+			using (StandInUnit.Start("--firmware", "2.3.1"))
+			using (var app = new App(a => a.When("ConfigScreen", f =>
+				{
+					a.WaitFor(() => a.Boxes.Count > 0, false);
+					AfterScan(a, f, "btnDone");
+				}), a => a.TrailHas("file only mode")))
+			{
+				Assert.Equal(new[] { "Unsupported version", "Use File-only mode?" }, app.Boxes);
+				Assert.False(app.Form.COM_ConfigScreen.IsConnected);
+			}
+		}
+
+		[Fact]
 		public void ExitFromTheConnectionDialogEndsTheProgram()
 		{
 			using (new NoUnit())

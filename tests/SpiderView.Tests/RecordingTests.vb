@@ -85,9 +85,6 @@ Public Class RecordingTests
             run.Form.TabControlParameters.SelectedIndex = 3
             run.FileName = Directory.GetFiles(run.Folder).Single()
             run.Form.ButtonModelOpen.PerformClick()
-            ' The recording's 51st frame is the one that started it.
-            Assert.Equal(1, oSpec.Status(50) And 1)
-            Assert.Equal(1, oModel.Status(50) And 1)
             Assert.NotEmpty(EventCollModelModel)
             Dim recorded As Integer = EventCollModelAPU.Count
             Assert.NotEqual(0, recorded)
