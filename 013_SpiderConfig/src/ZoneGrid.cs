@@ -131,6 +131,25 @@ namespace SpiderConfig
             }
         }
         
+        /// <summary>
+        /// Cell of the zone combo column. Mono's DataGridViewComboBoxCell ignores ValueMember: its
+        /// combo opens without the cell's value selected, and the picked text is stored as a string,
+        /// which the ZoneInfo property refuses. This cell selects and stores the ValueMember value.
+        /// </summary>
+        public class ZoneComboCell : DataGridViewComboBoxCell
+        {
+            public override void InitializeEditingControl(int rowIndex, object initialFormattedValue, DataGridViewCellStyle dataGridViewCellStyle)
+            {
+                base.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle);
+                ((ComboBox)DataGridView.EditingControl).SelectedValue = GetValue(rowIndex);
+            }
+
+            public override object ParseFormattedValue(object formattedValue, DataGridViewCellStyle cellStyle, TypeConverter formattedValueTypeConverter, TypeConverter valueTypeConverter)
+            {
+                return ((ComboBox)DataGridView.EditingControl).SelectedValue;
+            }
+        }
+
         public BindingList<TC_GridRecord> A_GridData = new BindingList<TC_GridRecord>();
         public BindingList<ZoneInfoWrap> A_ZoneNames = new BindingList<ZoneInfoWrap>();
 
@@ -253,6 +272,7 @@ namespace SpiderConfig
             {
                 // Create a combobox column
                 DataGridViewComboBoxColumn clmZoneCombo = new DataGridViewComboBoxColumn();
+                clmZoneCombo.CellTemplate = new ZoneComboCell();
                 // The combo lists the same A_ZoneNames objects that the rows reference, so a row's
                 // Zone_inf must come from A_ZoneNames for the combo to match it.
                 BindingSource srcForDisplay = new BindingSource();

@@ -59,6 +59,20 @@ namespace SpiderConfig.Tests
 			}
 		}
 
+		/// <summary>Picks a zone in a row's zone combo box as a user does, and ends the edit.</summary>
+		static void Pick(App app, ZoneGrid grid, int row, string zone)
+		{
+			app.Do(() =>
+			{
+				grid.CurrentCell = grid.Rows[row].Cells[2];
+				Assert.True(grid.BeginEdit(false));
+				var combo = (ComboBox)grid.EditingControl;
+				Assert.Equal(grid.Rows[row].Cells[2].FormattedValue, combo.Text);
+				combo.SelectedIndex = combo.FindStringExact(zone);
+				Assert.True(grid.EndEdit());
+			});
+		}
+
 		[Fact]
 		public void ReordersZonesAndWritesTheMap()
 		{
@@ -72,12 +86,15 @@ namespace SpiderConfig.Tests
 				Assert.True(app.Do(() => app.Field<Button>("m_ResetZoneOrderButton").Visible));
 				var grid = app.Field<ZoneGrid>("zoneGrid");
 				Assert.IsType<DataGridViewComboBoxColumn>(grid.Columns[2]);
-				// Swap the zones of the first two reflectors, as their combo boxes do.
-				app.Do(() =>
-				{
-					grid.A_GridData[1].Zone_inf = grid.A_ZoneNames[2].ZoneInf;
-					grid.A_GridData[2].Zone_inf = grid.A_ZoneNames[1].ZoneInf;
-				});
+				// Swap the zones of the first two reflectors in their combo boxes; a pick that
+				// duplicates another reflector's zone is marked red until it is undone.
+				Func<string> shown = () => app.Do(() => string.Join(" ", grid.Rows.Cast<DataGridViewRow>().Select(r => r.Cells[2].FormattedValue)));
+				Pick(app, grid, 1, "2");
+				Assert.Equal("- 2 2 3 4 -", shown());
+				Assert.True(app.Do(() => grid.HasZoneMapConflicts && grid.Rows[2].Cells[2].Style.BackColor == System.Drawing.Color.Red));
+				Pick(app, grid, 2, "1");
+				Assert.Equal("- 2 1 3 4 -", shown());
+				Assert.False(app.Do(() => grid.HasZoneMapConflicts));
 				app.Click("APUWriteButton");
 				app.WaitForScan();
 				var map = new int[55];
