@@ -2681,6 +2681,7 @@ namespace SpiderConfig
 
             if (COM_ConfigScreen.DialogResult == DialogResult.OK)
             {
+                bAppInitialized = true;
                 if (COM_ConfigScreen.IsConnected == true)
                 {
                     UI_SetEnabled(TE_UI_Mode.ALL_FUNCTIONS);

@@ -71,6 +71,12 @@ namespace SpiderConfig.Tests
 				Assert.True(app.Form.COM_ConfigScreen.IsConnected);
 				Assert.True(app.TrailHas("Reinitializing application data"));
 				Assert.True(app.Field<Button>("CalibrateButton").Enabled);
+				// After the reconnect, exit still asks about unwritten changes.
+				app.Do(() => app.Field<NumericUpDown>("LeadLenNumUpDown").Value = 300);
+				app.Answers.Enqueue("No");
+				app.Click("exitToolStripMenuItem");
+				Assert.False(app.Exited);
+				Assert.Equal(new[] { "Warning" }, app.Boxes);
 			}
 		}
 	}
