@@ -50,7 +50,7 @@ namespace SpiderConfig.Tests
 			using (var app = new App(a => a.When("ConfigScreen", f =>
 				{
 					a.WaitFor(() => a.Boxes.Count > 0, false);
-					AfterScan(a, f, "btnDone");
+					a.Do(() => f.Field<Button>("btnDone").PerformClick());
 				}), a => a.TrailHas("file only mode")))
 			{
 				Assert.Equal(new[] { "Unsupported version", "Use File-only mode?" }, app.Boxes);
