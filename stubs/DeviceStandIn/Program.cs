@@ -7,7 +7,8 @@
 // opens a pseudo-terminal, links it as /dev/ttyUSB<n> so that SerialPort.GetPortNames() lists it, and
 // prints that name as the first word of its first line. Ctrl+C, or the end of its standard input
 // with --quit-on-eof, removes the link and stops it. A program opens the port only when started
-// with LD_PRELOAD=libserialpty.so (stubs/serialpty), which sits beside this program.
+// with LD_PRELOAD=libserialpty.so (stubs/serialpty), which sits beside this program. A line typed on
+// its standard input, "fibres 350 900", says which zone fibres are connected (Unit.Connect).
 using System;
 using System.IO;
 using System.Runtime.InteropServices;
@@ -59,12 +60,17 @@ namespace DeviceStandIn
 			if (Libc.symlink(pts, link) != 0)
 				throw new IOException("Cannot link " + link + ": error " + Marshal.GetLastWin32Error());
 
-			Console.CancelKeyPress += (s, e) => Quit();
-			if (quitOnEof)
-				new Thread(() => { while (Console.In.ReadLine() != null) { } Quit(); }) { IsBackground = true }.Start();
-			Console.WriteLine("{0} ({1}): simulated FD525 unit, firmware {2}. Ctrl+C stops it.", link, pts, firmware);
-
 			var unit = new Unit(data => Write(master, data)) { Firmware = firmware };
+			Console.CancelKeyPress += (s, e) => Quit();
+			Console.WriteLine("{0} ({1}): simulated FD525 unit, firmware {2}. Ctrl+C stops it.", link, pts, firmware);
+			new Thread(() =>
+			{
+				for (string typed; (typed = Console.In.ReadLine()) != null; )
+					Console.WriteLine(unit.Connect(typed));
+				if (quitOnEof)
+					Quit();
+			}) { IsBackground = true }.Start();
+
 			var buffer = new byte[4096];
 			var line = new StringBuilder();
 			char last = '\0';

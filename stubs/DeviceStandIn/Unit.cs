@@ -37,6 +37,7 @@ namespace DeviceStandIn
 		bool tecEnabled, autoLaserPower;
 		List<int> centerPoints;
 		int[] centerPointMap;
+		volatile int[] fibres;
 		Dictionary<int, int> dac;
 		TimeSpan clockOffset;
 
@@ -212,18 +213,39 @@ namespace DeviceStandIn
 		#region sweeps and streams
 		/// <summary>
 		/// A configuration sweep finds the cable's reflectors: a reference 10 m into the cable, one
-		/// zone reflector per 250 m of cable (1 to 25) evenly spread, and the noise floor 5 m before
-		/// its end.
+		/// zone reflector per 250 m of cable (1 to 25) evenly spread, or one per connected fibre (see
+		/// Connect) that far past the reference, and the noise floor 5 m before its end. With no zone
+		/// reflector it reports the pattern the hosts take for none.
 		/// </summary>
 		void PlaceCenterPoints()
 		{
 			int points = cableLength * 2;
 			int zones = Math.Max(1, Math.Min(25, cableLength / 250));
+			int[] connected = fibres;
 			var found = new List<int> { 20 };
-			for (int z = 1; z <= zones; z++)
-				found.Add(20 + z * (points - 40) / (zones + 1));
+			if (connected != null)
+				found.AddRange(connected.Select(m => 20 + m * 2).Where(p => p > 20 && p < points - 10).OrderBy(p => p));
+			else
+				for (int z = 1; z <= zones; z++)
+					found.Add(20 + z * (points - 40) / (zones + 1));
 			found.Add(points - 10);
-			SetCenterPoints(string.Join(",", found));
+			SetCenterPoints(found.Count > 2 ? string.Join(",", found) : "100,200,330");
+		}
+
+		/// <summary>
+		/// A line typed at the stand-in: "fibres 350 900" says which zone fibres are connected, by
+		/// their lengths in metres; "fibres none" that none is; "fibres" alone goes back to the
+		/// reflectors every 250 m. Returns the line to print.
+		/// </summary>
+		public string Connect(string line)
+		{
+			string[] words = line.Split(new[] { ' ', '\t' }, StringSplitOptions.RemoveEmptyEntries);
+			string arg = string.Join(" ", words.Skip(1));
+			int[] lengths = Numbers(arg);
+			if (words.FirstOrDefault() != "fibres" || (lengths.Length == 0 && arg != "" && arg != "none"))
+				return "usage: fibres [none | metres ...]";
+			fibres = arg == "" ? null : lengths;
+			return arg == "" ? "fibres: a reflector every 250 m of the cable" : "fibres connected: " + (arg == "none" ? "none" : string.Join(" m, ", lengths) + " m");
 		}
 
 		/// <summary>

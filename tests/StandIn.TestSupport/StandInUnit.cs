@@ -51,6 +51,13 @@ namespace StandIn.TestSupport
 			return new StandInUnit(process, line.Result.Split(' ')[0]);
 		}
 
+		/// <summary>Types a line at the stand-in, e.g. "fibres 350 900", and returns the line it prints for it.</summary>
+		public string Type(string line)
+		{
+			process.StandardInput.WriteLine(line);
+			return process.StandardOutput.ReadLine();
+		}
+
 		public void Dispose()
 		{
 			// The end of its input stops it, also when the test host dies.

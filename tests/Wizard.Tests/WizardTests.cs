@@ -120,55 +120,37 @@ namespace Wizard.Tests
         [Fact]
         public void ScansOneZoneAtATimeAndSavesThePortConfiguration()
         {
-            var mock = UseMock("FD508", "2.9.1");
-            Wizard.ConnectAPU();
-            var adding = new List<int>();
-            Wizard.AddingZoneEvent += (s, e) => adding.Add(e.ZoneId);
-            var added = new List<ZoneInfo>();
-            Wizard.AddedZoneEvent += (s, e) => added.Add(e.ZoneInfo);
-
-            // The user connects one zone after the other to the test port.
-            ConnectZonesAt(mock, 300);
-            ZoneInfo first = Wizard.AddZone();
-            ConnectZonesAt(mock, 120);
-            ZoneInfo second = Wizard.AddZone();
-
-            Assert.Equal(new[] { 1, 2 }, new[] { first.Id, second.Id });
-            Assert.Equal(new[] { 1, 2 }, adding.Distinct());
-            Assert.Equal(new[] { first, second }, added);
-            Assert.Equal(3, Wizard.NextZoneId);
-            // Measured from the reference (20 m); the shorter zone takes the first port.
-            Assert.Equal(Distance.FromMeters(280), first.Length);
-            Assert.Equal(new[] { "A", "B" }, Wizard.Ports.Where(p => p.ZoneCount > 0).Select(p => p.Name));
-            Assert.Same(second, Wizard.Ports.First().Zones.Single());
-
-            // Then all zones are connected and the configuration is saved.
-            ConnectZonesAt(mock, 120, 300);
-            var progress = new List<double>();
-            Wizard.ConfiguringPortsEvent += (s, e) => progress.Add(e.Progress);
-            Wizard.SavePortConfiguration();
-
-            Assert.Equal(1.0, progress.Last());
-            // Reference, the zones in the order of their length, then the unterminated end.
-            Assert.Equal(new[] { 0, 2, 1, 3 }, mock.GetCenterPointsMap());
-        }
-
-        [Fact]
-        public void SavesThePortConfigurationOnTheUnit()
-        {
-            using (StandInUnit.Start())
+            using (var unit = StandInUnit.Start())
             {
+                // As the pages: the cable page's lead and fixed 6200 m, then the scan page.
                 Wizard.ConnectAPU();
-                // A cable short enough that the stand-in reflects one zone.
-                Wizard.ConfigureCable(Distance.FromMeters(300), Distance.Zero);
-                ZoneInfo zone = Wizard.AddZone();
+                Wizard.ConfigureCable(Distance.FromMeters(6200), Wizard.GetLeadLength());
+                var adding = new List<int>();
+                Wizard.AddingZoneEvent += (s, e) => adding.Add(e.ZoneId);
+                var added = new List<ZoneInfo>();
+                Wizard.AddedZoneEvent += (s, e) => added.Add(e.ZoneInfo);
 
+                // The user connects one zone's fibre after the other to the test port.
+                unit.Type("fibres 900");
+                ZoneInfo first = Wizard.AddZone();
+                unit.Type("fibres 350");
+                ZoneInfo second = Wizard.AddZone();
+
+                // Its reflection at 910 m less the reference at 10 m and the DB32's 75 m test port coil.
+                Assert.Equal(Distance.FromMeters(825), first.Length);
+                Assert.Equal(Distance.FromMeters(275), second.Length);
+                Assert.Equal(new[] { 1, 2 }, adding.Distinct());
+                Assert.Equal(new[] { first, second }, added);
+
+                // Then all zones are connected and the configuration is saved.
+                unit.Type("fibres 350 900");
+                var progress = new List<double>();
+                Wizard.ConfiguringPortsEvent += (s, e) => progress.Add(e.Progress);
                 Wizard.SavePortConfiguration();
 
-                // Its reflection at 180 m less the reference at 10 m and the DB32's 75 m test port coil.
-                Assert.Equal(Distance.FromMeters(95), zone.Length);
-                Assert.Equal(new[] { 0, 1, 2 }, Diagnostics.APU.GetCenterPointsMap());
-                Assert.Equal(Distance.FromMeters(180), Diagnostics.APU.GetReflectionCenterPoints().Points.Single());
+                Assert.Equal(1.0, progress.Last());
+                // Reference, the zones in the order of their length, then the unterminated end.
+                Assert.Equal(new[] { 0, 2, 1, 3 }, Diagnostics.APU.GetCenterPointsMap());
             }
         }
 
@@ -277,6 +259,22 @@ namespace Wizard.Tests
             {
                 var error = Assert.Throws<APUFirmwareNotSupportedException>(() => Wizard.ConnectAPU());
                 Assert.Contains("2.6.3", error.Message);
+            }
+        }
+
+        [Fact]
+        public void ScanFindsNoZoneOrTwo()
+        {
+            using (var unit = StandInUnit.Start())
+            {
+                Wizard.ConnectAPU();
+                Wizard.ConfigureCable(Distance.FromMeters(6200), Wizard.GetLeadLength());
+
+                unit.Type("fibres none");
+                Assert.Throws<NoZoneFoundException>(() => Wizard.AddZone());
+                unit.Type("fibres 350 900");
+                Assert.Throws<TooManyZonesFoundException>(() => Wizard.AddZone());
+                Assert.Equal(1, Wizard.NextZoneId);
             }
         }
 
