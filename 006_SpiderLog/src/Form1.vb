@@ -180,7 +180,7 @@ e:
         'Read until the next header
         fldCnt = 0
         bFound = False
-        On Error GoTo r
+        On Error GoTo s
         ' Records at most DATAMAX - 1 lines, since DataCnt starts at 1. The rest of the file
         ' is ignored.
         Do While (oFile.Peek > -1) And (DataCnt < DATAMAX)
@@ -271,8 +271,8 @@ e:
 
                 DataCnt += 1
             End If
-' A runtime error in the loop body lands here and skips DataCnt += 1. A partly written column is
-' then overwritten by the next recorded line.
+' A runtime error in the loop body lands here through s and skips DataCnt += 1. A partly written
+' column is then overwritten by the next recorded line.
 r:
             ' Cycles 0..Maximum-1 as an activity indicator, since the file length is never
             ' measured.
@@ -281,6 +281,7 @@ r:
             ' call FileRead and GraphViewRefresh.
             System.Windows.Forms.Application.DoEvents()
         Loop
+        On Error GoTo 0 ' s resumes in the loop, so it must not catch errors past it
 
         ' Closes the series with an all-NA column stamped with the last line read, stored at
         ' index DataCnt. It is not counted in the return value, so it sits beyond index Cnt -
@@ -314,6 +315,9 @@ r:
         oFile.Close()
         DataValid = True
         Return DataCnt
+' Resume clears the error, so the handler stays ready for the next bad line.
+s:
+        Resume r
     End Function
 
     Private Sub GraphViewRefresh(ByVal Cnt As Integer)

@@ -719,7 +719,8 @@ namespace Dratalin.GI
 
 		/// <summary>
 		/// The X value of a sample: from XSeriesValues when given, else spread evenly over the
-		/// X range its YValues array was given in, or centred in equal slots for column plots.
+		/// X range its YValues array was given in, or centred in equal slots for column plots: one
+		/// per major tick interval when the X axis centres its labels in them, as bar charts do.
 		/// </summary>
 		private double XValue(int plot, int sample, int count, bool slots)
 		{
@@ -732,7 +733,7 @@ namespace Dratalin.GI
 			}
 			double min = m_xSpread[0], max = m_xSpread[1];
 			if (slots)
-				return min + (sample + 0.5) * (max - min) / count;
+				return min + (sample + 0.5) * (max - min) / (m_xAxis.CenterLabels ? m_xAxis.MajorTickCount + 1 : count);
 			if (count < 2)
 				return (min + max) / 2;
 			return min + sample * (max - min) / (count - 1);

@@ -93,6 +93,31 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub StatDrawsEachZonesBarOverItsLabel()
+        Dim zones = {1, 20, 25}
+        OpenLog("01-15-2020 10:00:00 0",
+                "01-15-2020 10:00:01 " & String.Join(" ", Enumerable.Range(1, 25).Select(Function(z) If(zones.Contains(z), 16, 0))),
+                "01-15-2020 10:00:02 0")
+        CType(Ctl("TabControl1"), TabControl).SelectedIndex = 1
+        Application.DoEvents()
+        Dim stat = CType(Ctl("GraphStat"), Graph)
+        Dim bmp As New Bitmap(stat.Width, stat.Height)
+        stat.DrawToBitmap(bmp, New Rectangle(Point.Empty, stat.Size))
+        Dim plot = stat.PlotRectangle
+        Dim red = Function(x As Integer) bmp.GetPixel(x, plot.Bottom - 2).ToArgb() = Color.Red.ToArgb()
+        Dim labels = stat.XAxis.Labels.Cast(Of TickLabel)().Select(Function(t) t.Label).ToList()
+        For Each zone In zones
+            ' The axis centres each zone's label between two major ticks.
+            Dim x = CInt(plot.Left + (labels.IndexOf(CStr(zone)) + 0.5) * plot.Width / (stat.XAxis.MajorTickCount + 1))
+            Assert.True(red(x))
+            Dim left = x, right = x
+            Do While red(left - 1) : left -= 1 : Loop
+            Do While red(right + 1) : right += 1 : Loop
+            Assert.InRange((left + right) / 2 - x, -1, 1)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub ProcBoxesRereadWithEachProcessorsBits()
         OpenSample()
         SetChecked("CkBoxProc1", False)
@@ -137,16 +162,17 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub MalformedLineIsSkippedAndItsColumnReused()
+    Public Sub MalformedLinesAreSkippedAndTheirColumnsReused()
         OpenLog("01-15-2020 10:00:00 0 0",
                 "01-15-2020 10:00:01 16 x",
                 "01-15-2020 10:00:02 0 16",
-                "01-15-2020 10:00:03 0 0")
+                "01-15-2020 10:00:03 x 0",
+                "01-15-2020 10:00:04 16 0",
+                "01-15-2020 10:00:05 0 0")
         Dim y = View.YValues
-        Assert.Equal(3, y.GetLength(1))
-        Assert.Equal(#1/15/2020 10:00:02 AM#, View.XDateValues(1))
-        Assert.Equal(NA, y(4, 1))
-        Assert.Equal(2.0, y(7, 1))
+        Assert.Equal(4, y.GetLength(1))
+        Assert.Equal({#1/15/2020 10:00:02 AM#, #1/15/2020 10:00:04 AM#}, View.XDateValues.Skip(1).Take(2))
+        Assert.Equal({NA, 2.0, 1.0, NA}, {y(4, 1), y(7, 1), y(4, 2), y(7, 2)})
         Assert.EndsWith("complete.", CType(Ctl("LabelMessage"), Label).Text)
     End Sub
 End Class
