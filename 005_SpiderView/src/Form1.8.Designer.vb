@@ -443,7 +443,8 @@ Partial Class Form1
         '
         'Form1
         '
-        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(1016, 699)
         Me.Controls.Add(Me.MenuStrip1)
         Me.Controls.Add(Me.ProgressBarActivity)

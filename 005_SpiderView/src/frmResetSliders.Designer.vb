@@ -68,7 +68,6 @@ Partial Class frmResetSliders
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(217, 109)
-        Me.ControlBox = False
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnOK)
         Me.Controls.Add(Me.Label1)
@@ -79,6 +78,8 @@ Partial Class frmResetSliders
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Set all sliders to ..."
+        ' After the Text: under Mono a caption that comes back with a later Text takes its height from the client area.
+        Me.ControlBox = False
         CType(Me.nudSliderVal, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()

@@ -280,7 +280,6 @@ namespace SpiderConfig
             this.BackColor = System.Drawing.SystemColors.ControlLightLight;
             this.CausesValidation = false;
             this.ClientSize = new System.Drawing.Size(368, 353);
-            this.ControlBox = false;
             this.Controls.Add(this.copyrightDisplay);
             this.Controls.Add(this.grpVersion);
             this.Controls.Add(this.cmdClose);
@@ -294,6 +293,8 @@ namespace SpiderConfig
             this.ShowInTaskbar = false;
             this.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen;
             this.Text = "About 500 Series Config";
+            // After the Text: under Mono a caption that comes back with a later Text takes its height from the client area.
+            this.ControlBox = false;
             ((System.ComponentModel.ISupportInitialize)(this.pictureBox1)).EndInit();
             this.grpVersion.ResumeLayout(false);
             this.ResumeLayout(false);

@@ -199,7 +199,6 @@ namespace SpiderConfig
 		this.CausesValidation = false;
 		this.ClientSize = new System.Drawing.Size(312, 253);
 		this.ContextMenuStrip = this.contextMenuHelp;
-		this.ControlBox = false;
 		this.Controls.Add(this.btnDisconnect);
 		this.Controls.Add(this.groupBox1);
 		this.Controls.Add(this.btnExit);
@@ -218,6 +217,8 @@ namespace SpiderConfig
 		this.ShowInTaskbar = false;
 		this.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen;
 		this.Text = "APU Connection ";
+		// After the Text: under Mono a caption that comes back with a later Text takes its height from the client area.
+		this.ControlBox = false;
 		this.KeyDown += new System.Windows.Forms.KeyEventHandler(this.ConfigScreen_KeyDown);
 		this.Load += new System.EventHandler(this.ConfigScreen_Load);
 		this.groupBox1.ResumeLayout(false);

@@ -12,9 +12,6 @@ Namespace My
 
         Protected Overrides Sub OnCreateMainForm()
             Me.MainForm = Global.SpiderLog.Form1
-            ' Mono scales the form's AutoScaleBaseSize layout twice inside the tab pages, which
-            ' pushes the Events/Alarms/Faults boxes out of the window.
-            Me.MainForm.AutoScaleMode = Global.System.Windows.Forms.AutoScaleMode.None
         End Sub
 
     End Class
