@@ -91,6 +91,9 @@ namespace DeviceStandIn
 			AddSpiderViewCommands();
 		}
 
+		/// <summary>The center points a unit has before its first configuration: the pattern the hosts take for "not configured".</summary>
+		static readonly int[] NotConfigured = { 100, 200, 330 };
+
 		/// <summary>The factory values; a new unit has no center points of its own yet.</summary>
 		void Reset()
 		{
@@ -100,8 +103,7 @@ namespace DeviceStandIn
 			fault = 9994;
 			defaultLaserCurrent = laserSetPoint = 60;
 			tecEnabled = autoLaserPower = true;
-			// The pattern the hosts take for "not configured".
-			centerPoints = new List<int> { 100, 200, 330 };
+			centerPoints = NotConfigured.ToList();
 			centerPointMap = new[] { 0, 1, 2 };
 			dac = new Dictionary<int, int>();
 			clockOffset = TimeSpan.Zero;
@@ -229,7 +231,9 @@ namespace DeviceStandIn
 				for (int z = 1; z <= zones; z++)
 					found.Add(20 + z * (points - 40) / (zones + 1));
 			found.Add(points - 10);
-			SetCenterPoints(found.Count > 2 ? string.Join(",", found) : "100,200,330");
+			if (found.Count == 2)
+				found = NotConfigured.ToList();
+			SetCenterPoints(string.Join(",", found));
 		}
 
 		/// <summary>
