@@ -59,6 +59,17 @@ namespace SpiderConfig.Tests
 		}
 
 		[Fact]
+		public void ConnectWaitsForTheFirstScan()
+		{
+			using (var screen = new ConfigScreen())
+			{
+				screen.Show();
+				screen.Field<Button>("btnDisconnect").PerformClick();
+				Assert.False(screen.IsConnected);
+			}
+		}
+
+		[Fact]
 		public void ExitFromTheConnectionDialogEndsTheProgram()
 		{
 			using (new NoUnit())

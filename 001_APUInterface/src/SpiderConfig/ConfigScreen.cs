@@ -50,6 +50,7 @@ namespace SpiderConfig
       // These stay disabled until the first scan has filled the list.
       cbxAPUs.Enabled = false;
       btnDone.Enabled = false;
+      btnDisconnect.Enabled = false;
       FirstStartup = true;
     }
 
