@@ -154,7 +154,7 @@ namespace AVFader
 		[
 		Category("Behavior"),
 		Description("when this property is true, the minimum is the top of the component"),
-		DefaultValue(true),
+		DefaultValue(false),
 		Bindable(true)
 		]
 		public bool Inverted
@@ -189,10 +189,13 @@ namespace AVFader
 			set
 			{
 				_minValue = value;
-				// A narrowed range pulls the value in through the Value setter, which repositions
-				// the thumb.
+				// A narrowed range pulls the stored value in directly, since the Value setter
+				// would mirror it on an inverted fader, and repositions the thumb.
 				if(_value < _minValue)
-					Value = _minValue;
+				{
+					_value = _minValue;
+					MoveSlider();
+				}
 				else
 				{
 					MoveSlider();
@@ -251,7 +254,10 @@ namespace AVFader
 				{
 					_maxValue = value;
 					if(_value > _maxValue)
-						Value = _maxValue;
+					{
+						_value = _maxValue;
+						MoveSlider();
+					}
 					else
 					{
 						MoveSlider();
@@ -316,6 +322,7 @@ namespace AVFader
 
 			// Center slider
 			picSlider.Left = this.Width/2 - picSlider.Width/2;
+			MoveSlider();
 
 			// Repaint control
 			Invalidate();
@@ -468,8 +475,9 @@ namespace AVFader
 			// This maps _value to a thumb position, with the maximum at the top. For example, min
 			// 0, max 100, _value 50, Height 120 and a thumb height of 30 give HeightAvail 90 and
 			// Top 45. ValueChanged is raised on every call, including from the constructor.
-			int Span = Math.Abs(this._maxValue) +Math.Abs(_minValue);
-			float Percent = (float)this._value / (float)Span;
+			// A range with Minimum equal to Maximum counts as 1, so the thumb rests at the bottom.
+			int Span = Math.Max(1, this._maxValue - _minValue);
+			float Percent = (float)(this._value - _minValue) / (float)Span;
 			int HeightAvail = this.Height - picSlider.Height;
 			picSlider.Top = HeightAvail - Convert.ToInt32(Percent*HeightAvail);
 			if(ValueChanged != null)this.ValueChanged(this,new System.EventArgs());
@@ -483,8 +491,8 @@ namespace AVFader
 		{
 			int heightAvail = this.Height - picSlider.Height;
 			float percent= (float)picSlider.Top / (float)heightAvail;
-			int temp = Convert.ToInt32(percent*(Math.Abs(_maxValue) +Math.Abs(_minValue)));
-			_value = (_maxValue >= 0?_maxValue - temp:_maxValue + temp);
+			int temp = Convert.ToInt32(percent*(_maxValue - _minValue));
+			_value = _maxValue - temp;
 			if(ValueChanged != null)this.ValueChanged(this,new System.EventArgs());
 		}
 	}
