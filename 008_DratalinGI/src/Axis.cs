@@ -932,7 +932,7 @@ namespace Dratalin.GI
 					if (m_minValue > 0 && m_minValue < m_maxValue)
 					{
 						temp = Math.Log10(m_minValue);
-						temp2 = Math.Floor(Math.Round(temp, (int)Math.Abs(temp)));
+						temp2 = Math.Floor(temp);
 						if (temp != temp2)
 						{
 							m_minValue = Math.Pow(10, temp2);
