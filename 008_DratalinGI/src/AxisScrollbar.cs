@@ -23,8 +23,8 @@ namespace Dratalin.GI
 
 		public override PropertyDescriptorCollection GetProperties(ITypeDescriptorContext context, object value, Attribute[] attributes) 
 		{
-			// Any property not named below is left out. Unmatched slots stay null in the sorted
-			// array.
+			// Any property not named below is left out. The sorted array is trimmed to the
+			// matched properties.
 			PropertyDescriptorCollection pdc = TypeDescriptor.GetProperties(value, attributes);
 			int count = pdc.Count;
 			PropertyDescriptor[] sorted = new PropertyDescriptor[count];
@@ -50,6 +50,7 @@ namespace Dratalin.GI
 				}
 			}
 
+			Array.Resize(ref sorted, t);
 			PropertyDescriptorCollection newPDC = new PropertyDescriptorCollection(sorted);
 
 			return newPDC; 
