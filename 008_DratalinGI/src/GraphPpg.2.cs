@@ -80,6 +80,8 @@ namespace Dratalin.GI
 			//
 			// plots
 			//
+			if (m_Plots != null && m_Plots.Length > 0)
+			{
 			pnlPlotColor.BackColor = m_Plots[m_PlotNumber].Color;
 			pnlLowAlarmColor.BackColor = m_Plots[m_PlotNumber].LowAlarmColor;
 			pnlHighAlarmColor.BackColor= m_Plots[m_PlotNumber].HighAlarmColor;
@@ -94,6 +96,7 @@ namespace Dratalin.GI
 			txtLowAlarmValue.Text = m_Plots[m_PlotNumber].LowAlarmValue.ToString();
 			chkHighAlarmEnable.Checked = m_Plots[m_PlotNumber].HighAlarmEnable;
 			txtHighAlarmValue.Text = m_Plots[m_PlotNumber].HighAlarmValue.ToString();
+			}
 
 
 			//
@@ -250,7 +253,10 @@ namespace Dratalin.GI
 			//
 			// plots
 			//
-			numPlot_ValueChanged(this,null);
+			if (m_Plots != null && m_Plots.Length > 0)
+			{
+				numPlot_ValueChanged(this,null);
+			}
 			m_Graph.Plots = m_Plots;
 
 			//
@@ -314,6 +320,7 @@ namespace Dratalin.GI
 
 			m_Graph.XAxis = m_XAxis;
 			m_Graph.XAxisScrollbar = m_XAxisScrollbar;
+			m_Graph.XAxisAutoScale = chkXAutoScale.Checked;
 
 			//
 			// Y Axis Left
@@ -340,6 +347,7 @@ namespace Dratalin.GI
 
 			m_Graph.YLeftAxis = m_YLeftAxis;
 			m_Graph.YLeftAxisScrollbar = m_YLeftAxisScrollbar;
+			m_Graph.YLeftAxisAutoScale = chkYLeftAxisAutoscale.Checked;
 
 			
 			//
@@ -367,6 +375,7 @@ namespace Dratalin.GI
 
 			m_Graph.YRightAxis = m_YRightAxis;
 			m_Graph.YRightAxisScrollbar = m_YRightAxisScrollbar;
+			m_Graph.YRightAxisAutoScale = chkYRightAxisAutoscale.Checked;
 			m_Graph.ResumeLayout();
 		}
 
@@ -554,8 +563,13 @@ namespace Dratalin.GI
 			// including saves that do not switch plots.
 			if( m_Plots[m_PlotNumber].Symbol == Symbol.Custom)
 			{
-				Bitmap g = new Bitmap(txtCustomSymbolFile.Text);
-				m_Plots[m_PlotNumber].SymbolBitmap = g;
+				try
+				{
+					Bitmap g = new Bitmap(txtCustomSymbolFile.Text);
+					m_Plots[m_PlotNumber].SymbolBitmap = g;
+				}
+				catch
+				{}
 			}
 
 			// get values of the new plot

@@ -42,11 +42,13 @@ namespace DratalinGI.Tests
 				Find<ComboBox>(page, "cmbPlotType").Text = "Step";
 				Find<ComboBox>(page, "cmbBorderStyle").Text = "FixedSingle";
 				Find<NumericUpDown>(page, "numYLeftAxisMax").Value = 25;
+				Find<CheckBox>(page, "chkXAutoScale").Checked = true;
 				Find<Button>(page, "btnApply").PerformClick();
 			}
 			Assert.Equal(PlotType.Step, graph.Plots[1].PlotType);
 			Assert.Equal(BorderStyle.FixedSingle, graph.Border.Style);
 			Assert.Equal(25, graph.YLeftAxis.MaxValue);
+			Assert.True(graph.XAxisAutoScale);
 		}
 	}
 }
