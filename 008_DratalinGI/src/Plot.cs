@@ -126,7 +126,7 @@ namespace Dratalin.GI
 		public Color Color
 		{
 			get { return m_color; }
-			set{m_color = value;}
+			set{if(m_color != value){m_color = value;m_init = false;}}
 		}
 		
 		[Description("Determines if the plot is visible")]
