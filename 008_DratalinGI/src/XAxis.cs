@@ -164,8 +164,10 @@ namespace Dratalin.GI
 				float majStep = (float)(rc.Right-rc.Left)/tickCount;
 				float logX=x;
 				float majX=x;
+				int logTotal = 9 * tickCount;
+				m_minorTickXValues = new float[logTotal + 1];
 
-				for (i=0; i<=minorTotal; i++)
+				for (i=0; i<=logTotal; i++)
 				{
 					// A log axis always uses 9 minor steps per decade, whatever m_minorTickCount
 					// is. Index 0, 9, 18 and so on marks a decade start.
