@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using System.Globalization;
 using System.IO;
 using System.IO.Ports;
 using System.Linq;
@@ -575,7 +576,7 @@ namespace CALBETOR.Devices.Serial
             // tabs. An odd trailing token is ignored. A repeated name throws from Add, and a value
             // that is not numeric throws from Parse.
             for (var i = 0; i + 1 < tokens.Length; i += 2)
-                values.Add(tokens[i], double.Parse(tokens[i + 1]));
+                values.Add(tokens[i], double.Parse(tokens[i + 1], CultureInfo.InvariantCulture));
 
             return values;
         }
