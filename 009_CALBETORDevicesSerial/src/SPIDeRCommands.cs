@@ -138,9 +138,9 @@ namespace CALBETOR.Devices.Serial
             var responseValue = response.Replace("CABLELEN=", String.Empty);
 
             double cableLengthMeters;
-            // Parsed with the current culture, unlike the center points, which use the invariant
-            // culture; a comma-decimal locale can read "12.5" differently.
-            var parsed = Double.TryParse(responseValue, out cableLengthMeters);
+            // Parsed with the invariant culture, like the center points, so "12.5" reads the same
+            // in every locale.
+            var parsed = Double.TryParse(responseValue, NumberStyles.Float | NumberStyles.AllowThousands, CultureInfo.InvariantCulture, out cableLengthMeters);
 
             if (parsed == false)
             {
@@ -190,7 +190,7 @@ namespace CALBETOR.Devices.Serial
             var responseValue = response.Replace("LEADLEN=", String.Empty);
 
             double leadLengthMeters;
-            var parsed = Double.TryParse(responseValue, out leadLengthMeters);
+            var parsed = Double.TryParse(responseValue, NumberStyles.Float | NumberStyles.AllowThousands, CultureInfo.InvariantCulture, out leadLengthMeters);
 
             if (parsed == false)
             {

@@ -1,6 +1,8 @@
 using System;
+using System.Globalization;
 using System.IO;
 using System.Linq;
+using System.Threading;
 using CALBETOR.Devices.Serial;
 using CALBETOR.Utilities.Units;
 using Xunit;
@@ -32,6 +34,19 @@ namespace DevicesSerial.Tests
             Assert.False(SPIDeRCommands.ParseGetAutoLaserPowerCommandResponse("Automatic Laser Power Control? N"));
             Assert.Equal(1234, SPIDeRCommands.ParseGetDACValueCommandResponse(DACChannel.LaserCurrent, "DAC Channel [1] = 1234"));
             SPIDeRCommands.ValidateSetCableLengthCommandResponse("");
+
+            // The unit's dotted lengths read the same under a comma-decimal culture.
+            CultureInfo culture = Thread.CurrentThread.CurrentCulture;
+            Thread.CurrentThread.CurrentCulture = new CultureInfo("de-DE");
+            try
+            {
+                Assert.Equal(12.5, SPIDeRCommands.ParseGetCableLengthCommandResponse("CABLELEN=12.5").TotalMeters);
+                Assert.Equal(3.5, SPIDeRCommands.ParseGetLeadLengthCommandResponse("LEADLEN=3.5").TotalMeters);
+            }
+            finally
+            {
+                Thread.CurrentThread.CurrentCulture = culture;
+            }
         }
 
         [Fact]
