@@ -1793,12 +1793,14 @@ namespace SpiderConfig
 
 		/// <summary>
 		/// The file must hold an ArrayList of at most MAXPOINT SerialGraphData entries. More
-		/// entries overrun GraphData, and any other element type fails the cast in the loop. The
-		/// axes are reset to 0..7000 m and 0..100.
+		/// entries overrun GraphData, and any other element type fails the cast in the loop; such a
+		/// file is reported in a message. The axes are reset to 0..7000 m and 0..100.
 		/// </summary>
 		private void LoadGraphFromSerialBinaryFile(string filename)
 		{
 			Stream openFileStream = new FileStream(filename, FileMode.Open);
+			try
+			{
 			BinaryFormatter bFormater = new BinaryFormatter();
 			// Must be set before Deserialize so types outside the allowed list are rejected.
 			bFormater.Binder = new GraphDataBinder();
@@ -1826,6 +1828,19 @@ namespace SpiderConfig
 			mniSaveBinary.Enabled = (GraphCleared[0] == false);
 			GraphUpdate();
 			VerticalMarkerReset(-1);
+			}
+			catch (Exception)
+			{
+				MessageBox.Show(
+					"An error occurred: Either the selected file is of an invalid type, corrupted or empty.",
+					"Error while reading from " + filename,
+					MessageBoxButtons.OK,
+					MessageBoxIcon.Error);
+			}
+			finally
+			{
+				openFileStream.Close();
+			}
 		}
 
 		/// <summary>

@@ -33,6 +33,11 @@ namespace SpiderConfig.Tests
 				app.Click("mniLoadBinary");
 				Assert.Equal(peak, data[0, 400]);
 				Assert.False(app.Field<bool[]>("GraphCleared")[0]);
+
+				File.WriteAllText(file, "not a trace");
+				app.ChooseFile(file);
+				app.Click("mniLoadBinary");
+				Assert.Equal(new[] { "Error while reading from " + file }, app.Boxes);
 			}
 		}
 
