@@ -259,6 +259,7 @@ namespace Wizard.Tests
             {
                 var error = Assert.Throws<APUFirmwareNotSupportedException>(() => Wizard.ConnectAPU());
                 Assert.Contains("2.6.3", error.Message);
+                Assert.False(Diagnostics.APU.IsConnected);
             }
         }
 

@@ -312,6 +312,15 @@ namespace CALBETOR.SPIDeR.PortAssignmentWizard.Controllers
 
                     APUConnectedEvent.SafeInvoke(this, new APUConnectedEventArgs(m_CachedAPUInfo));
                 }
+                catch
+                {
+                    if (APU.IsConnected)
+                    {
+                        APU.Disconnect();
+                    }
+                    m_CachedAPUInfo = null;
+                    throw;
+                }
                 finally
                 {
                     IsAPUBusy = false;
