@@ -166,6 +166,7 @@ namespace CALBETOR.SPIDeR.PortAssignmentWizard.Views
                 if (m_bIsNewScan)
                 {
                     m_ReflectionSeries.Clear();
+                    m_NextReflectionGraphIndex = 0;
                     m_bIsNewScan = false;
                 }
 
