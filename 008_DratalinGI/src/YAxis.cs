@@ -206,7 +206,8 @@ labelColor,
 				// log axis
 				majorSpacing = (float)(rc.Bottom - rc.Top)/tickCount;
 
-				m_minorTickYValues = new float[minorTotal+1];
+				int logTotal = 9 * tickCount;
+				m_minorTickYValues = new float[logTotal+1];
 
 				float majStep = majorSpacing;
 				// Log ticks are built upward from rc.Bottom, while the linear ticks run down from
@@ -215,7 +216,7 @@ labelColor,
 				float majY = rc.Bottom;
 				float logOffset;
 
-				for (i=0; i<minorTotal; i++)
+				for (i=0; i<logTotal; i++)
 				{
 					// Each decade has 9 steps. Index multiples of 9 only move logY to the next
 					// decade base and draw nothing.
@@ -377,14 +378,15 @@ labelColor,
 				
 				majorSpacing = (float)(rc.Bottom - rc.Top)/tickCount;  // first divide it for the # of ticks
 
-				m_minorTickYValues = new float[minorTotal+1];
+				int logTotal = 9 * tickCount;
+				m_minorTickYValues = new float[logTotal+1];
 			
 				float majStep = majorSpacing;
 				float logY=rc.Bottom;
 				float majY = rc.Bottom;
 				float logOffset;
 
-				for (i=0; i<minorTotal; i++)
+				for (i=0; i<logTotal; i++)
 				{
 					if (i % 9 == 0)
 					{
