@@ -57,8 +57,8 @@ Public Class EventMarker
             ElseIf Value > graphMaxX - Me.Width / 2 Then
                 Value = CInt(graphMaxX - Me.Width / 2)
             End If
-            ' Below one pixel per point, every position maps to index 0.
-            If graphScale < 1 Then
+            ' With no pixels between MinX and MaxX, every position maps to index 0.
+            If graphScale <= 0 Then
                 graphIndex = 0
             Else
                 graphIndex = CInt((Value - graphMinX) / graphScale)
