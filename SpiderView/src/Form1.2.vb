@@ -46,9 +46,9 @@ Partial Public Class Form1
         Dim KeyState(256) As Byte
         ' // Get the key information.
         GetKeyboardState(KeyState)
-        ' GetKeyboardState packs several bits into each byte. This returns True only when the byte
-        ' is exactly 1, so any other combination reads as False.
-        GetKeyState = IIf(KeyState(KeyCode) = 1, True, False)
+        ' GetKeyboardState packs several bits into each byte. This returns True only when the
+        ' high-order (down) bit is set, whatever the other bits hold.
+        GetKeyState = IIf((KeyState(KeyCode) And &H80) <> 0, True, False)
     End Function
 #End Region
 
@@ -67,9 +67,9 @@ Partial Public Class Form1
         ' The whole array is written back below, so reading it first keeps every other key in its
         ' current state.
         GetKeyboardState(KeyArray) 'Make KeyArray to be up to date.
-        ' CInt(True) is -1 in VB, so Abs maps True to 1 and False to 0. The key's byte is replaced
-        ' outright, and a Key above 255 throws.
-        KeyArray(Key) = CByte(Math.Abs(CInt(State))) 'Change the key state.
+        ' CInt(True) is -1 in VB, so Abs maps True to 1 and False to 0, which is then moved up to the
+        ' high-order (down) bit. The key's byte is replaced outright, and a Key above 255 throws.
+        KeyArray(Key) = CByte(Math.Abs(CInt(State)) * &H80) 'Change the key state.
         SetKeyboardState(KeyArray) 'Set the keys state.
 
     End Sub
