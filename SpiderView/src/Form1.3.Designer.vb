@@ -267,7 +267,7 @@ Partial Public Class Form1
         Me.hprHelpProvider.SetHelpNavigator(Me.NumericUpDownDurationAlarm1P2, System.Windows.Forms.HelpNavigator.TopicId)
         Me.NumericUpDownDurationAlarm1P2.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
         Me.NumericUpDownDurationAlarm1P2.Location = New System.Drawing.Point(152, 84)
-        Me.NumericUpDownDurationAlarm1P2.Maximum = New Decimal(New Integer() {NUMZONES_FOR_ARG, 0, 0, 65536})
+        Me.NumericUpDownDurationAlarm1P2.Maximum = New Decimal(New Integer() {25, 0, 0, 65536})
         Me.NumericUpDownDurationAlarm1P2.Minimum = New Decimal(New Integer() {1, 0, 0, 65536})
         Me.NumericUpDownDurationAlarm1P2.Name = "NumericUpDownDurationAlarm1P2"
         Me.hprHelpProvider.SetShowHelp(Me.NumericUpDownDurationAlarm1P2, True)
