@@ -17,7 +17,7 @@ Partial Public Class Form1
         fMain = Me
         'HELP
         'Form1 uses its own direcory for the chm file so I use AppDir here 
-        SYS_ApplicationDir = New DirectoryInfo(Directory.GetCurrentDirectory())
+        SYS_ApplicationDir = New DirectoryInfo(Application.StartupPath)
 
         hprHelpProvider.HelpNamespace = SYS_ApplicationDir.FullName & "\SPIDeR View.chm"
 
@@ -617,7 +617,7 @@ L0:
         Dim TREEV As TreeView = CType(sender, TreeView)
 
         ' Hyperzone nodes (level 0) cannot be dragged; only zones move.
-        If TREEV.SelectedNode.Level = 0 Then
+        If CType(e.Item, TreeNode).Level = 0 Then
             Exit Sub
         End If
 

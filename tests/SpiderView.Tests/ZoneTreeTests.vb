@@ -102,7 +102,7 @@ Public Class HelpTests
             ' A right click on the button (WM_CONTEXTMENU) opens its Help menu.
             Raise(run.Form.Button1, "WndProc", Windows.Forms.Message.Create(run.Form.Button1.Handle, &H7B, run.Form.Button1.Handle, New IntPtr(-1)))
             run.Form.HelpToolStripMenuItem2.PerformClick()
-            Dim file As String = Path.Combine(Directory.GetCurrentDirectory(), "SPIDeR View.chm")
+            Dim file As String = Path.Combine(Application.StartupPath, "SPIDeR View.chm")
             Assert.Equal({file & "::/html\hs10.htm", file, file & "::/html\hs1032.htm"}, run.Messages.Select(Function(m) m.Substring(m.IndexOf("CommandLine=") + 14).Split(""""c)(0)))
             Assert.All(run.Messages, Sub(m) Assert.Contains("The help viewer could not load.", m))
 
