@@ -680,6 +680,7 @@ ErrHandler:
                                          buf, _
                                          80, _
                                          OpenFileDialog1.FileName)
+            TextBoxCableAPD.Text = buf.ToString
 
             j = 2
 

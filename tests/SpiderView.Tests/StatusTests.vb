@@ -104,7 +104,7 @@ Public Class StatusTests
 
     ''' <summary>
     ''' Capture copies the live traces to the stored ones; a .cbs file keeps the reference, noise
-    ''' and zone levels and opens them as the stored traces after Clear.
+    ''' and zone levels and opens them as the stored traces after Clear, and the detector value.
     ''' </summary>
     <Fact>
     Public Sub CaptureAndCableFileRoundTripKeepTheLevels()
@@ -116,12 +116,14 @@ Public Class StatusTests
             run.FileName = Path.Combine(run.Folder, "cable.cbs")
             run.Form.ButtonCableSave.PerformClick()
             Dim saved() As Double = {RawData(0, 0), RawData(3, 0), RawData(5, 0)}
+            File.WriteAllText(run.FileName, System.Text.RegularExpressions.Regex.Replace(File.ReadAllText(run.FileName), "Detector=\d+", "Detector=1234"))
 
             run.Form.ButtonCableClear.PerformClick()
             Assert.True(RawData.Cast(Of Double)().All(Function(v) v = 0))
             run.Form.ButtonCableOpen.PerformClick()
             Assert.Equal(saved, {RawData(2, 0), RawData(4, 50), RawData(6, 50)})
             Assert.True(saved.All(Function(v) v > 0))
+            Assert.Equal("1234", run.Form.TextBoxCableAPD.Text)
             Assert.Empty(run.Messages)
         End Using
     End Sub
