@@ -494,6 +494,7 @@ ErrHandler:
         Dim SettingsFile As OpenFileDialog
         Dim FileLine As String
         Dim reducer As Regex
+        Dim streamreader As StreamReader = Nothing
         SettingsFile = New OpenFileDialog
         FileLine = ""
         SettingsFile.InitialDirectory = DataDirectory
@@ -501,7 +502,7 @@ ErrHandler:
         SettingsFile.FilterIndex = 0
         If SettingsFile.ShowDialog() = Windows.Forms.DialogResult.OK Then
             DataDirectory = System.IO.Path.GetDirectoryName(SettingsFile.FileName)
-            Dim streamreader As StreamReader = New StreamReader(SettingsFile.FileName)
+            streamreader = New StreamReader(SettingsFile.FileName)
             While streamreader.EndOfStream <> True
                 FileLine = streamreader.ReadLine()
                 ' Trim is needed here because the save routine right-aligns the hyperzone to three
@@ -545,6 +546,7 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        If streamreader IsNot Nothing Then streamreader.Dispose()
         MsgBox(Err.Description)
         Message("")
     End Sub
