@@ -70,6 +70,7 @@ OnErrGoTo:
 
     Private Sub TreeViewZone_AfterLabelEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs) Handles TreeViewZone.AfterLabelEdit
         If e.Label Is Nothing Then
+            TreeViewZone.LabelEdit = False
             Exit Sub
         End If
 
@@ -267,7 +268,7 @@ OnErrGoTo:
                     oSerial.Write("ECHO=0")
                     ReadSelectedHyperzoneParameters()
                 Else
-                    MessageBox.Show(Me.ComboBoxPort.SelectedItem & " could not be opened." _
+                    MessageBox.Show(COM_ConfigScreen.oAPU.APU_Info.COM_port & " could not be opened." _
                         & ControlChars.CrLf & "The port might be busy or not available.", _
                                     "I/O error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     UserEnable()
@@ -338,7 +339,7 @@ OnErrGoTo:
                     oSerial.Write("ECHO=0")
                     ReadSelectedHyperzoneParameters()
                 Else
-                    MessageBox.Show(Me.ComboBoxPort.SelectedItem & " could not be opened." _
+                    MessageBox.Show(COM_ConfigScreen.oAPU.APU_Info.COM_port & " could not be opened." _
                         & ControlChars.CrLf & "The port might be busy or not available.", _
                                     "I/O error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     UserEnable()
