@@ -258,9 +258,9 @@ StartUpError:
         On Error GoTo FilterError
         ' Filters are sent only once start-up is valid and the port is open. An empty
         ' SpectralFilter registry path sends nothing.
+        Dim FreeFileiN As Integer = 0
         If StartValid And CommOpen Then
 
-            Dim FreeFileiN As Integer = 0
             Dim strFilterTemp As String = ""
             Dim strFilterSpectralFilterPath As String = ""
             strFilterSpectralFilterPath = CStr(Application.UserAppDataRegistry.GetValue("SpectralFilter", ""))
@@ -290,6 +290,8 @@ StartUpError:
         Exit Sub
 
 FilterError:
+        MessageAppend("error " & Err.Description)
+        If FreeFileiN <> 0 Then FileClose(FreeFileiN)
 
     End Sub
 
