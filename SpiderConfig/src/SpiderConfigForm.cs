@@ -264,9 +264,8 @@ namespace SpiderConfig
 
 		private void SpiderConfig_Load(object sender, EventArgs e)
 		{
-            // Taken from the working directory at start-up; the help file paths below are built
-            // from it.
-            SYS_ApplicationDir = new DirectoryInfo(Directory.GetCurrentDirectory());
+            // The program's own folder; the help file paths below are built from it.
+            SYS_ApplicationDir = new DirectoryInfo(Application.StartupPath);
             DirectoryInfo dirCommonAppData = new DirectoryInfo(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData));
             SYS_AppData_Common = new DirectoryInfo(Path.Combine(dirCommonAppData.FullName, Application.ProductName));
             // A failure to create the folder is ignored; SYS_LoadSettings then finds no file and
@@ -3035,7 +3034,7 @@ namespace SpiderConfig
 
 		private void mniHelp_Click(object sender, EventArgs e)
 		{
-			Help.ShowHelp(O_frmHelpDummy, SYS_HelpFile);
+			Help.ShowHelp(O_frmHelpDummy, helpProvider1.HelpNamespace);
 		}
 
 		/*
@@ -3212,14 +3211,14 @@ namespace SpiderConfig
 
         private void SpiderConfig_HelpButtonClicked(object sender, CancelEventArgs e)
 		{
-			Help.ShowHelp(O_frmHelpDummy, SYS_HelpFile);
+			Help.ShowHelp(O_frmHelpDummy, helpProvider1.HelpNamespace);
 		}
 
 		private void SpiderConfig_KeyDown(object sender, KeyEventArgs e)
 		{
 			if (e.KeyCode == Keys.F1)
 			{
-				Help.ShowHelp(O_frmHelpDummy, SYS_HelpFile);
+				Help.ShowHelp(O_frmHelpDummy, helpProvider1.HelpNamespace);
 			}
 		}
 

@@ -26,6 +26,7 @@ namespace SpiderConfig.Tests
 				// F1 hands the help file to Mono's help viewer, which is not installed here.
 				app.Do(() => app.Form.Call("OnKeyDown", new KeyEventArgs(Keys.F1)));
 				Assert.Contains("help viewer", app.Texts.Last());
+				Assert.Contains(System.IO.Path.Combine(Application.StartupPath, "SPIDeR Config.chm"), app.Texts.Last());
 			}
 		}
 
