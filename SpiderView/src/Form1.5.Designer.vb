@@ -42,7 +42,7 @@ Partial Class Form1
         Me.NumericUpDownModelP1EventWin.Name = "NumericUpDownModelP1EventWin"
         Me.hprHelpProvider.SetShowHelp(Me.NumericUpDownModelP1EventWin, True)
         Me.NumericUpDownModelP1EventWin.Size = New System.Drawing.Size(47, 20)
-        Me.NumericUpDownModelP1EventWin.TabIndex = NUMZONES_FOR_ARG
+        Me.NumericUpDownModelP1EventWin.TabIndex = 25
         Me.NumericUpDownModelP1EventWin.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.NumericUpDownModelP1EventWin.Value = New Decimal(New Integer() {200, 0, 0, 65536})
         '
@@ -135,7 +135,7 @@ Partial Class Form1
         Me.hprHelpProvider.SetHelpNavigator(Me.NumericUpDownModelP1Duration, System.Windows.Forms.HelpNavigator.TopicId)
         Me.NumericUpDownModelP1Duration.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
         Me.NumericUpDownModelP1Duration.Location = New System.Drawing.Point(133, 68)
-        Me.NumericUpDownModelP1Duration.Maximum = New Decimal(New Integer() {NUMZONES_FOR_ARG, 0, 0, 65536})
+        Me.NumericUpDownModelP1Duration.Maximum = New Decimal(New Integer() {25, 0, 0, 65536})
         Me.NumericUpDownModelP1Duration.Minimum = New Decimal(New Integer() {1, 0, 0, 65536})
         Me.NumericUpDownModelP1Duration.Name = "NumericUpDownModelP1Duration"
         Me.hprHelpProvider.SetShowHelp(Me.NumericUpDownModelP1Duration, True)
@@ -291,7 +291,7 @@ Partial Class Form1
         Me.NumericUpDownModelP2EventWin.Name = "NumericUpDownModelP2EventWin"
         Me.hprHelpProvider.SetShowHelp(Me.NumericUpDownModelP2EventWin, True)
         Me.NumericUpDownModelP2EventWin.Size = New System.Drawing.Size(47, 20)
-        Me.NumericUpDownModelP2EventWin.TabIndex = NUMZONES_FOR_ARG
+        Me.NumericUpDownModelP2EventWin.TabIndex = 25
         Me.NumericUpDownModelP2EventWin.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.NumericUpDownModelP2EventWin.Value = New Decimal(New Integer() {200, 0, 0, 65536})
         '
@@ -384,7 +384,7 @@ Partial Class Form1
         Me.hprHelpProvider.SetHelpNavigator(Me.NumericUpDownModelP2Duration, System.Windows.Forms.HelpNavigator.TopicId)
         Me.NumericUpDownModelP2Duration.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
         Me.NumericUpDownModelP2Duration.Location = New System.Drawing.Point(133, 68)
-        Me.NumericUpDownModelP2Duration.Maximum = New Decimal(New Integer() {NUMZONES_FOR_ARG, 0, 0, 65536})
+        Me.NumericUpDownModelP2Duration.Maximum = New Decimal(New Integer() {25, 0, 0, 65536})
         Me.NumericUpDownModelP2Duration.Minimum = New Decimal(New Integer() {1, 0, 0, 65536})
         Me.NumericUpDownModelP2Duration.Name = "NumericUpDownModelP2Duration"
         Me.hprHelpProvider.SetShowHelp(Me.NumericUpDownModelP2Duration, True)

@@ -877,7 +877,7 @@ Partial Class Form1
         Me.AvFader26.Size = New System.Drawing.Size(8, 160)
         Me.AvFader26.StepLarge = CType(10, UInteger)
         Me.AvFader26.StepSmall = CType(2, UInteger)
-        Me.AvFader26.TabIndex = NUMZONES_FOR_ARG
+        Me.AvFader26.TabIndex = 25
         Me.AvFader26.TickColor = System.Drawing.Color.Black
         Me.AvFader26.TickFrequency = 32
         Me.AvFader26.Value = 254

@@ -562,7 +562,7 @@ Partial Class Form1
         Me.ButtonAPURead.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.ButtonAPURead.ImageKey = "EnvelopeOpen.gif"
         Me.ButtonAPURead.ImageList = Me.m_IconsImageList
-        Me.ButtonAPURead.Location = New System.Drawing.Point(53, NUMZONES_FOR_ARG)
+        Me.ButtonAPURead.Location = New System.Drawing.Point(53, 25)
         Me.ButtonAPURead.Name = "ButtonAPURead"
         Me.hprHelpProvider.SetShowHelp(Me.ButtonAPURead, True)
         Me.ButtonAPURead.Size = New System.Drawing.Size(89, 36)
@@ -608,7 +608,7 @@ Partial Class Form1
         Me.ButtonAPUWrite.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.ButtonAPUWrite.ImageKey = "Draw.gif"
         Me.ButtonAPUWrite.ImageList = Me.m_IconsImageList
-        Me.ButtonAPUWrite.Location = New System.Drawing.Point(204, NUMZONES_FOR_ARG)
+        Me.ButtonAPUWrite.Location = New System.Drawing.Point(204, 25)
         Me.ButtonAPUWrite.Name = "ButtonAPUWrite"
         Me.hprHelpProvider.SetShowHelp(Me.ButtonAPUWrite, True)
         Me.ButtonAPUWrite.Size = New System.Drawing.Size(89, 36)
