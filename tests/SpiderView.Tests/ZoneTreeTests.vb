@@ -48,9 +48,7 @@ Public Class ZoneTreeTests
             ThreeZones(run, "1,1,1")
             Dim zone As TreeNode = run.Form.TreeViewZone.Nodes(0).Nodes(1)
             ' A rename left unchanged ends the one edit that F2 allowed.
-            run.Form.TreeViewZone.SelectedNode = zone
-            Raise(run.Form.TreeViewZone, "OnPreviewKeyDown", New PreviewKeyDownEventArgs(Keys.F2))
-            zone.EndEdit(False)
+            Rename(run, zone, zone.Text)
             Assert.False(run.Form.TreeViewZone.LabelEdit)
             Rename(run, zone, "gate")
             Assert.Equal("GATE", zone.Text)
