@@ -165,7 +165,7 @@ namespace SpiderConfig
         public ZoneGrid()
         {
             InitializeComponent();
-            RowEnter += delegate (object sender, DataGridViewCellEventArgs e) { OnRowEnter(e); SelectionChanged(sender, e); };
+            RowEnter += delegate (object sender, DataGridViewCellEventArgs e) { OnRowEnter(e); if (SelectionChanged != null) SelectionChanged(sender, e); };
         }
         
         public ZoneGrid(IContainer container) : this()
@@ -181,11 +181,11 @@ namespace SpiderConfig
         public bool HasDefaultOrdering
         {
             get {
-                // Default ordering means row i has zone i for every row. Reference and Noise Floor
-                // share zone 0, so a grid of three or more rows never passes this check.
+                // Default ordering means row i has zone i for every row but the Noise Floor, which
+                // shares zone 0 with the Reference.
                 for (int i = 0; i < this.Count; i++)
                 {
-                    if(A_GridData[i].Zone_inf.ZoneIndex != i)
+                    if(A_GridData[i].Zone_inf.ZoneIndex != (i == this.Count - 1 ? 0 : i))
                         return false;
                 }
                 return true;
@@ -399,9 +399,9 @@ namespace SpiderConfig
             if (i < 0 || i >= Count)
                 return;
 
-            // This changes the shared ZoneInfo, so every row referencing it and its combo item
-            // change too.
-            A_GridData[i].Zone_inf.ZoneIndex = zonenum;
+            // The row takes the zone's own ZoneInfo from A_ZoneNames, so the combo items keep
+            // their numbers.
+            A_GridData[i].Zone_inf = FindZoneInfoWrap(A_ZoneNames, zonenum).ZoneInf;
         }
 
         public bool IsNoiseFloorSelected
@@ -455,12 +455,14 @@ namespace SpiderConfig
             // prev_zone_index is a list position in A_ZoneNames and relies on position equalling
             // zone number. For a middle insert, the new row takes zone ins_index and later zones
             // shift up by one below.
+            int sel = SelectedIndex;
             A_GridData.Insert(ins_index, new TC_GridRecord(refl_name, cpn_pos_m, A_ZoneNames[prev_zone_index].ZoneInf));
-            if (SelectedIndex >= ins_index)
+            if (sel >= ins_index)
             {
-                // Keeps the same record selected after rows shift down; SelectedIndex is read
-                // after the insert.
-                Rows[ins_index + 1].Selected = true;
+                // Keeps the same record selected after rows shift down; sel is read before the
+                // insert, and a selection left on the old index is cleared.
+                Rows[sel].Selected = false;
+                Rows[sel + 1].Selected = true;
             }
 
             for (int i = 1; i < (A_GridData.Count - 1); i++)
@@ -515,11 +517,12 @@ namespace SpiderConfig
                 A_GridData[rem_index - 1].Reflection_name = "Noise Floor";
             }
 
+            int sel = SelectedIndex;
             A_GridData.RemoveAt(rem_index);
 
-            if (SelectedIndex > rem_index || (SelectedIndex == rem_index && rem_index >= Count))
+            if (sel > rem_index || (sel == rem_index && rem_index >= Count))
             {
-                SelectCenterPoint(SelectedIndex - 1);
+                SelectCenterPoint(sel - 1);
             }
 							
             for (int i = 1; i < (A_GridData.Count - 1); i++)

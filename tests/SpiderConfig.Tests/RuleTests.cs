@@ -14,7 +14,6 @@ namespace SpiderConfig.Tests
 
 		public RuleTests()
 		{
-			grid.SelectionChanged += delegate { };
 			form.Controls.Add(grid);
 			form.Show();
 			grid.Setup();
@@ -45,6 +44,19 @@ namespace SpiderConfig.Tests
 		}
 
 		[Fact]
+		public void InsertAndRemoveKeepTheSelectedRecord()
+		{
+			grid.Load(new double[] { 100, 200, 300, 400, 500 });
+			grid.SelectCenterPoint(3);
+			grid.InsertCenterPoint(2, 250);
+			grid.RemoveCenterPoint(1);
+			Assert.Equal(new[] { 3 }, Enumerable.Range(0, grid.Count).Where(i => grid.Rows[i].Selected));
+			Assert.Equal(400, grid.GetCenterPoint(3));
+			// Entering a row raises the grid's SelectionChanged, here with no handler.
+			grid.CurrentCell = grid[0, 1];
+		}
+
+		[Fact]
 		public void RemoveRenumbersAndKeepsReferenceReflectorAndNoiseFloor()
 		{
 			grid.Load(new double[] { 100, 200, 300, 400, 500 });
@@ -61,6 +73,7 @@ namespace SpiderConfig.Tests
 		{
 			grid.Load(new double[] { 100, 200, 300, 400, 500 }, new[] { 0, 3, 1, 2, 0 });
 			Assert.Equal("100:0 200:3 300:1 400:2 500:0", State());
+			Assert.False(grid.HasDefaultOrdering);
 			grid.RemoveCenterPoint(1);
 			Assert.Equal("100:0 300:1 400:2 500:0", State());
 			grid.A_GridData[2].Zone_inf = grid.A_ZoneNames[1].ZoneInf;
@@ -69,6 +82,11 @@ namespace SpiderConfig.Tests
 			grid.ResetZoneOrdering();
 			Assert.Equal("100:0 300:1 400:2 500:0", State());
 			Assert.False(grid.HasZoneMapConflicts);
+			Assert.True(grid.HasDefaultOrdering);
+			grid.SetZone(1, 2);
+			Assert.Equal("100:0 300:2 400:2 500:0", State());
+			grid.ResetZoneOrdering();
+			Assert.Equal("100:0 300:1 400:2 500:0", State());
 		}
 
 		[Fact]
