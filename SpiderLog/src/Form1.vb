@@ -286,7 +286,7 @@ r:
         ' Closes the series with an all-NA column stamped with the last line read, stored at
         ' index DataCnt. It is not counted in the return value, so it sits beyond index Cnt -
         ' 1, which GraphViewRefresh uses as the axis maximum.
-        If (TryParseDateTime(ItemAry(0), ItemAry(1), dt)) Then
+        If (ItemAry IsNot Nothing AndAlso ItemAry.Length >= 2 AndAlso TryParseDateTime(ItemAry(0), ItemAry(1), dt)) Then
             If (dtPrev = dt) Then
                 'Next data, will show as multiple point, add 100ms
                 dt = dt.AddMilliseconds(100)

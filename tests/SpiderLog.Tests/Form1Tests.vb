@@ -174,5 +174,10 @@ Public Class Form1Tests
         Assert.Equal({#1/15/2020 10:00:02 AM#, #1/15/2020 10:00:04 AM#}, View.XDateValues.Skip(1).Take(2))
         Assert.Equal({NA, 2.0, 1.0, NA}, {y(4, 1), y(7, 1), y(4, 2), y(7, 2)})
         Assert.EndsWith("complete.", CType(Ctl("LabelMessage"), Label).Text)
+
+        ' A last line of fewer than two fields closes the series without a final column.
+        OpenLog("01-15-2020 10:00:00 0", "01-15-2020 10:00:01 16", "")
+        Assert.EndsWith("complete.", CType(Ctl("LabelMessage"), Label).Text)
+        Assert.Equal({NA, 1.0}, {View.YValues(4, 0), View.YValues(4, 1)})
     End Sub
 End Class
