@@ -179,5 +179,6 @@ Public Class Form1Tests
         OpenLog("01-15-2020 10:00:00 0", "01-15-2020 10:00:01 16", "")
         Assert.EndsWith("complete.", CType(Ctl("LabelMessage"), Label).Text)
         Assert.Equal({NA, 1.0}, {View.YValues(4, 0), View.YValues(4, 1)})
+        Assert.Equal(2, View.YValues.GetLength(1))
     End Sub
 End Class
