@@ -61,8 +61,10 @@ namespace SpiderConfig.Tests
 				double x = app.Do(() => marker.IndexValue);
 				Assert.InRange(x, 198, 202);
 				Assert.True(app.Do(() => marker.Visible));
-				Assert.Equal(string.Format("{0:0.0}", x), app.Do(() => app.Field<Label>("lblX").Text));
-				Assert.Equal(string.Format("{0:0}", app.Field<double[,]>("GraphData")[0, (int)(x * 2)]), app.Do(() => app.Field<Label>("lblY").Text));
+				// The readout follows the pointer over the graph, so it is read once the pointer has left.
+				app.Do(() => Cursor.Position = app.Field<Label>("lblY").PointToScreen(System.Drawing.Point.Empty));
+				string y = string.Format("{0:0}", app.Field<double[,]>("GraphData")[0, (int)(x * 2)]);
+				app.WaitFor(() => app.Field<Label>("lblX").Text == string.Format("{0:0.0}", x) && app.Field<Label>("lblY").Text == y, seconds: 5);
 			}
 		}
 	}
